@@ -20,18 +20,18 @@ Public Class GeneracionPDF
         Dim cb As PdfContentByte
         ' The frame images load before the Try, so a missing image file throws to the caller
         ' before any PDF file is created.
-        Dim recuadroIzquierdo As Image = Image.GetInstance(My.Application.Info.DirectoryPath & "\recuadroIzquierdoPDF.jpg")
+        Dim recuadroIzquierdo As Image = Image.GetInstance(IO.Path.Combine(My.Application.Info.DirectoryPath, "recuadroIzquierdoPDF.jpg"))
         recuadroIzquierdo.ScalePercent(55.0F)
         recuadroIzquierdo.SetAbsolutePosition(45.0F, 655.0F)
         ' The right frame uses the same file as the printed page. The other three frames have
         ' their own PDF files.
-        Dim recuadroDerecho As Image = Image.GetInstance(My.Application.Info.DirectoryPath & "\recuadroDerecho.jpg")
+        Dim recuadroDerecho As Image = Image.GetInstance(IO.Path.Combine(My.Application.Info.DirectoryPath, "recuadroDerecho.jpg"))
         recuadroDerecho.ScalePercent(62.0F)
         recuadroDerecho.SetAbsolutePosition(350.0F, 500.0F)
-        Dim recuadroCentral As Image = Image.GetInstance(My.Application.Info.DirectoryPath & "\recuadroCentralPDF.jpg")
+        Dim recuadroCentral As Image = Image.GetInstance(IO.Path.Combine(My.Application.Info.DirectoryPath, "recuadroCentralPDF.jpg"))
         recuadroCentral.ScalePercent(60.0F)
         recuadroCentral.SetAbsolutePosition(45.0F, 280.0F)
-        Dim recuadroInferior As Image = Image.GetInstance(My.Application.Info.DirectoryPath & "\recuadroInferiorPDF.jpg")
+        Dim recuadroInferior As Image = Image.GetInstance(IO.Path.Combine(My.Application.Info.DirectoryPath, "recuadroInferiorPDF.jpg"))
         recuadroInferior.ScalePercent(60.0F)
         recuadroInferior.SetAbsolutePosition(45.0F, 30.0F)
         ' The name depends only on r.Id. FileMode.Create overwrites an earlier note with the same

@@ -179,10 +179,10 @@ Public Class Impresion
     ''' from the application folder on every call.
     ''' </summary>
     Public Sub crearRecuadros(ByVal x As Integer, ByVal y As Integer, ByVal e As PrintPageEventArgs, ByVal esDeposito As Boolean, ByVal esAduana As Boolean)
-        Dim recuadroIzquierdo As Image = Image.FromFile(My.Application.Info.DirectoryPath & "\recuadroIzquierdo.jpg")
-        Dim recuadroDerecho As Image = Image.FromFile(My.Application.Info.DirectoryPath & "\recuadroDerecho.jpg")
-        Dim recuadroCentral As Image = Image.FromFile(My.Application.Info.DirectoryPath & "\recuadroCentral.jpg")
-        Dim recuadroInferior As Image = Image.FromFile(My.Application.Info.DirectoryPath & "\recuadroInferior.jpg")
+        Dim recuadroIzquierdo As Image = Image.FromFile(IO.Path.Combine(My.Application.Info.DirectoryPath, "recuadroIzquierdo.jpg"))
+        Dim recuadroDerecho As Image = Image.FromFile(IO.Path.Combine(My.Application.Info.DirectoryPath, "recuadroDerecho.jpg"))
+        Dim recuadroCentral As Image = Image.FromFile(IO.Path.Combine(My.Application.Info.DirectoryPath, "recuadroCentral.jpg"))
+        Dim recuadroInferior As Image = Image.FromFile(IO.Path.Combine(My.Application.Info.DirectoryPath, "recuadroInferior.jpg"))
 
         ' DrawImage with three points takes upper-left, upper-right and lower-left, and stretches
         ' the image to fit. Here the left frame is 440 wide and 80 tall, with its top at y + 115 =

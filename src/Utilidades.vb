@@ -81,7 +81,7 @@ Public Class Utilidades
         Dim cb As PdfContentByte
 
         'AGREGAMOS UNA IMAGEN DE OTROS ORIGENES
-        Dim trace As Image = Image.GetInstance(My.Application.Info.DirectoryPath & "\grafico.jpg")
+        Dim trace As Image = Image.GetInstance(IO.Path.Combine(My.Application.Info.DirectoryPath, "grafico.jpg"))
 
         'reducimos el tamaño de la imagen
         trace.ScalePercent(60)
@@ -157,17 +157,17 @@ Public Class Utilidades
 
         ' All three images are loaded before the Try. A missing file throws out of this method
         ' without opening anything.
-        Dim trace As Image = Image.GetInstance(My.Application.Info.DirectoryPath & "\selmevia.png")
+        Dim trace As Image = Image.GetInstance(IO.Path.Combine(My.Application.Info.DirectoryPath, "selmevia.png"))
         trace.ScalePercent(50)
         ' Positions are measured from the top of an A2 page. The logo sits 40 points below the top
         ' edge, and the two background strips sit 100 and 118 points below it.
         trace.SetAbsolutePosition(20, iTextSharp.text.PageSize.A2.Height - 40)
 
-        Dim fondo As Image = Image.GetInstance(My.Application.Info.DirectoryPath & "\fondo_fecha.png")
+        Dim fondo As Image = Image.GetInstance(IO.Path.Combine(My.Application.Info.DirectoryPath, "fondo_fecha.png"))
         fondo.ScalePercent(50)
         fondo.SetAbsolutePosition(20, iTextSharp.text.PageSize.A2.Height - 100)
 
-        Dim fondoCabeceras As Image = Image.GetInstance(My.Application.Info.DirectoryPath & "\fondo_cabeceras.png")
+        Dim fondoCabeceras As Image = Image.GetInstance(IO.Path.Combine(My.Application.Info.DirectoryPath, "fondo_cabeceras.png"))
         fondoCabeceras.ScalePercent(80)
         fondoCabeceras.SetAbsolutePosition(20, iTextSharp.text.PageSize.A2.Height - 118)
 
@@ -361,15 +361,15 @@ Public Class Utilidades
         Dim ALTO_PDF = 20
 
 
-        Dim trace As Image = Image.GetInstance(My.Application.Info.DirectoryPath & "\selmevia.png")
+        Dim trace As Image = Image.GetInstance(IO.Path.Combine(My.Application.Info.DirectoryPath, "selmevia.png"))
         trace.ScalePercent(50)
         trace.SetAbsolutePosition(20, iTextSharp.text.PageSize.A2.Height - 40)
 
-        Dim fondo As Image = Image.GetInstance(My.Application.Info.DirectoryPath & "\fondo_fecha.png")
+        Dim fondo As Image = Image.GetInstance(IO.Path.Combine(My.Application.Info.DirectoryPath, "fondo_fecha.png"))
         fondo.ScalePercent(50)
         fondo.SetAbsolutePosition(20, iTextSharp.text.PageSize.A2.Height - 100)
 
-        Dim fondoCabeceras As Image = Image.GetInstance(My.Application.Info.DirectoryPath & "\fondo_cabeceras.png")
+        Dim fondoCabeceras As Image = Image.GetInstance(IO.Path.Combine(My.Application.Info.DirectoryPath, "fondo_cabeceras.png"))
         fondoCabeceras.ScalePercent(80)
         fondoCabeceras.SetAbsolutePosition(20, iTextSharp.text.PageSize.A2.Height - 118)
 
@@ -553,15 +553,15 @@ Public Class Utilidades
 
         ' The three template images are stacked at y 650, 420 and 150 at half size. They make up
         ' the printed form that the fixed text positions below are lined up against.
-        Dim trace As Image = Image.GetInstance(My.Application.Info.DirectoryPath & "\plantillaremito1.jpg")
+        Dim trace As Image = Image.GetInstance(IO.Path.Combine(My.Application.Info.DirectoryPath, "plantillaremito1.jpg"))
         trace.ScalePercent(50)
         trace.SetAbsolutePosition(20, 650)
 
-        Dim trace2 As Image = Image.GetInstance(My.Application.Info.DirectoryPath & "\plantillaremito2.jpg")
+        Dim trace2 As Image = Image.GetInstance(IO.Path.Combine(My.Application.Info.DirectoryPath, "plantillaremito2.jpg"))
         trace2.ScalePercent(50)
         trace2.SetAbsolutePosition(20, 420)
 
-        Dim trace3 As Image = Image.GetInstance(My.Application.Info.DirectoryPath & "\plantillaremito3.jpg")
+        Dim trace3 As Image = Image.GetInstance(IO.Path.Combine(My.Application.Info.DirectoryPath, "plantillaremito3.jpg"))
         trace3.ScalePercent(50)
         trace3.SetAbsolutePosition(20, 150)
 

@@ -291,7 +291,7 @@ Public Class frmPendienteFacturacion
 
         ' The icon file is read from the application folder once per row; if it is missing, this
         ' throws.
-        Dim img2 As Image = Image.FromFile(My.Application.Info.DirectoryPath & "\adjuntarCosto2.ico")
+        Dim img2 As Image = Image.FromFile(IO.Path.Combine(My.Application.Info.DirectoryPath, "adjuntarCosto2.ico"))
         Dim bm As New Bitmap(img2, New Size(35, 35))
 
 
