@@ -72,7 +72,7 @@ Public Class frmPendienteFacturacion
                     ' The row index is counted by hand to follow the For Each order of the grid
                     ' rows.
                     remitoFila.Id = lstLista.Item("NUMERO", contador).Value
-                    remitoFila.Factura = lstLista.Item("Factura", contador).Value
+                    remitoFila.Factura = lstLista.Item("FACTURA", contador).Value
 
                     ' Only checked rows get their billing state changed, but the invoice number
                     ' below is saved for every row.
@@ -135,9 +135,9 @@ Public Class frmPendienteFacturacion
         Me.button1.Top = (Me.Height - 150)
         Me.cmdExportar.Top = (Me.Height - 150)
         Me.lblInfo.Top = (Me.Height - 100)
-        Me.lstLista.Columns("Bultos").Width = 70
+        Me.lstLista.Columns("BULTOS").Width = 70
         ' Tied to form height: 600 gives a width of 120.
-        Me.lstLista.Columns("Cliente").Width = Me.Height / 5
+        Me.lstLista.Columns("CLIENTE").Width = Me.Height / 5
     End Sub
     
 
