@@ -22,6 +22,8 @@ Public Class pCliente
         da.Fill(dataset, "cliente")
 
         Dim lista As New List(Of Cliente)
+        ' An insert, update or delete fills no table.
+        If Not dataset.Tables.Contains("cliente") Then Return lista
         For Each fila As DataRow In dataset.Tables("cliente").Rows
             Dim c As New Cliente(fila("nombre"), fila("direccion"), fila("telefono"), fila("mail"), fila("mail_recibo"), fila("mensaje"), fila("km"), fila("dir_doc"), fila("ciudad"), fila("cod_alma"), fila("alma_cotizado"), fila("seguro_cotizado"), fila("importe_canon"), fila("almacenamiento"), fila("canon"))
             c.propId = fila("id")

@@ -65,7 +65,7 @@ Public Class pCostoRemito
         dataset.Reset()
         command.Connection = connGlobal
         command.Parameters.Clear()
-        command.CommandText = "Select C.descripcion As nom_costo, CR.id, CR.id_remito,C.costo,C.id As id_costo,CR.monto_personalizado,C.codigo As codigo ,  R.sres, R.tipo from costo_remito CR, costos_adicionales C, remito R where CR.id_costo=C.id And CR.id_remito=R.id and R.tipo=@tipo And R.sres=@sres group by C.codigo"
+        command.CommandText = "Select C.descripcion As nom_costo, CR.id, CR.id_remito,C.costo,C.id As id_costo,CR.monto_personalizado,C.codigo As codigo ,  R.sres, R.tipo from costo_remito CR, costos_adicionales C, remito R where CR.id_costo=C.id And CR.id_remito=R.numero and R.tipo=@tipo And R.sres=@sres group by C.codigo"
         ' A missing type or client name matches only rows with an empty value.
         command.Parameters.AddWithValue("@tipo", If(rto.Tipo, ""))
         command.Parameters.AddWithValue("@sres", If(nomCliente, ""))

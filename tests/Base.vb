@@ -1,0 +1,83 @@
+Imports System.Configuration
+Imports System.Reflection
+Imports MySql.Data.MySqlClient
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' What the tests share: the program's own settings and connection on emptied tables, and an
+''' answer for the message boxes that the forms show.
+''' </summary>
+Module Base
+
+    ''' <summary>
+    ''' Connects as the start does, with the settings of the program's config, and empties every
+    ''' table but the schema's canon cost.
+    ''' </summary>
+    Sub Reiniciar()
+        ' frmListaRemitos leaves its culture on the thread; each test starts from the machine's.
+        Threading.Thread.CurrentThread.CurrentCulture = Globalization.CultureInfo.InstalledUICulture
+        Dim config = ConfigurationManager.OpenExeConfiguration(GetType(pConexion).Assembly.Location)
+        servidor = config.AppSettings.Settings("servidor").Value
+        remotoLocal = config.AppSettings.Settings("remotoLocal").Value
+        Call New pConexion().ConectarBase()
+        Ejecutar("delete from remito; delete from costo_remito; delete from cliente; delete from expiracion; delete from costos_adicionales where codigo<>'625'")
+        esModificacion = False
+    End Sub
+
+    ''' <summary>
+    ''' Saves a note through pRemito and returns its number.
+    ''' </summary>
+    Function NuevoRemito(tipo As String, sres As String, Optional numero As String = Nothing, Optional fecha As Date = Nothing) As Integer
+        Dim r As New Remito With {.Tipo = tipo, .Sres = sres, .Numero = numero, .Fecha = If(fecha = Nothing, Date.Today, fecha), .Referencia = "REF-" & sres}
+        Return New pRemito().ingresarRemito(r)
+    End Function
+
+    ''' <summary>
+    ''' Adds a cost line to a note through pCostoRemito.
+    ''' </summary>
+    Sub NuevoCostoRemito(numero As Integer, idCosto As Integer, monto As String)
+        Call New pCostoRemito().ingresarCostoRemito(numero, New List(Of CostoRemito) From {New CostoRemito With {.IdCosto = idCosto, .MontoReal = monto}})
+    End Sub
+
+    Function Ejecutar(sql As String, ParamArray valores() As Object) As Object
+        Using cmd As New MySqlCommand(sql, connGlobal)
+            For i = 0 To valores.Length - 1
+                cmd.Parameters.AddWithValue("@p" & i, valores(i))
+            Next
+            Return cmd.ExecuteScalar()
+        End Using
+    End Function
+
+    ''' <summary>
+    ''' Adds a cost and returns its id.
+    ''' </summary>
+    Function NuevoCosto(codigo As String, descripcion As String, ordinal As Integer, Optional costo As Double = 0) As Integer
+        Return Ejecutar("insert into costos_adicionales (codigo,descripcion,costo,ordinal) values (@p0,@p1,@p2,@p3); select last_insert_id()", codigo, descripcion, costo, ordinal)
+    End Function
+
+    ''' <summary>
+    ''' Runs accion, answering each message box it shows with respuesta, and returns their texts.
+    ''' </summary>
+    Function Mensajes(accion As Action, Optional respuesta As DialogResult = DialogResult.OK) As List(Of String)
+        Dim textos As New List(Of String)
+        Dim vistos As New HashSet(Of Form)
+        Dim reloj As New Timer With {.Interval = 50}
+        AddHandler reloj.Tick, Sub()
+                                   For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                                       If f.GetType().Name = "MessageBoxForm" AndAlso vistos.Add(f) Then
+                                           textos.Add(f.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(f))
+                                           f.DialogResult = respuesta
+                                       End If
+                                   Next
+                               End Sub
+        reloj.Start()
+        Try
+            accion()
+        Finally
+            reloj.Dispose()
+        End Try
+        Return textos
+    End Function
+
+End Module

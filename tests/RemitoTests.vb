@@ -1,0 +1,103 @@
+Imports System.Drawing.Printing
+
+Public Class RemitoTests
+
+    <Fact>
+    Sub UnRemitoNuevoTomaElSiguienteNumeroYGuardaSusCostos()
+        Reiniciar()
+        Dim flete As Integer = NuevoCosto("101", "FLETE", 1)
+        NuevoCostoRemito(NuevoRemito("INGRESO", "Acme", "4"), flete, "50")
+        NuevoRemito("EGRESO", "Acme", "9")
+        Call New pCliente().ingresarCliente(New Cliente With {.propNombre = "Acme"})
+
+        Dim frm As New frmRemito
+        frm.Show()
+        frm.vaciarCampos()
+        frm.cboTipo.Text = "INGRESO"
+        frm.cboSres.Text = "Acme"
+        Assert.Equal({"101", "FLETE", "50"}, frm.dgvCostos.Rows(0).Cells.Cast(Of DataGridViewCell)().Select(Function(c) c.Value).ToArray())
+        frm.dgvCostos.Rows(0).Cells("MONTO").Value = "75"
+        frm.txtReferencia.Text = "R-77"
+        Assert.Equal({"Se guardó el remito 5"}, Mensajes(Sub() frm.CmdGuardarClick(Nothing, EventArgs.Empty)))
+
+        Assert.Equal("5", frm.txtId.Text)
+        Dim guardado As Remito = New pRemito().obtenerRemitoPorId("5", False)
+        Assert.Equal({"INGRESO", "Acme", "R-77"}, {guardado.Tipo, guardado.Sres, guardado.Referencia})
+        Assert.Equal(75.0, guardado.TotalCostos)
+        Assert.Equal(50.0, New pRemito().obtenerRemitoPorId("4", False).TotalCostos)
+        frm.Close()
+    End Sub
+
+    <Fact>
+    Sub UnRemitoAbiertoDesdeLaListaConservaSuNumero()
+        Reiniciar()
+        Dim flete As Integer = NuevoCosto("101", "FLETE", 1)
+        NuevoCostoRemito(NuevoRemito("INGRESO", "Acme"), flete, "20")
+        Dim lista As New frmListaRemitos
+        lista.Show()
+        lista.CmdBuscarClick(Nothing, EventArgs.Empty)
+        CType(lista.Controls.Find("lstLista", True)(0), ListView).Items(0).Selected = True
+        lista.seleccionar()
+
+        Dim frm As frmRemito = My.MyProject.Forms.frmRemito
+        Assert.Equal({"1", "Acme", "INGRESO", "REF-Acme"}, {frm.txtId.Text, frm.cboSres.Text, frm.cboTipo.Text, frm.txtReferencia.Text})
+        Assert.Equal("20", frm.dgvCostos.Rows(0).Cells("MONTO").Value)
+        frm.txtReferencia.Text = "R-2"
+        frm.dgvCostos.Rows(0).Cells("MONTO").Value = "30"
+        Mensajes(Sub() frm.CmdGuardarClick(Nothing, EventArgs.Empty))
+
+        Assert.Equal("1", frm.txtId.Text)
+        Dim guardado As Remito = New pRemito().obtenerRemitoPorId("1", False)
+        Assert.Equal("R-2", guardado.Referencia)
+        Assert.Equal(30.0, guardado.TotalCostos)
+        Assert.Equal(1, New pRemito().obtenerRemitos("", "", "", "", "TODOS").Count)
+        frm.Close()
+        lista.Close()
+    End Sub
+
+    <Fact>
+    Sub SinClienteNoSeGuardaNada()
+        Reiniciar()
+        Dim frm As New frmRemito
+        frm.Show()
+        frm.vaciarCampos()
+        frm.cboTipo.Text = "INGRESO"
+        Assert.Equal({"Debe indicar un cliente"}, Mensajes(Sub() frm.CmdGuardarClick(Nothing, EventArgs.Empty)))
+        Assert.Empty(New pRemito().obtenerRemitos("", "", "", "", "TODOS"))
+        frm.Close()
+    End Sub
+
+    ''' <summary>
+    ''' Draws the page as the print handler does and tells whether anything lies where the cost
+    ''' table and its total go.
+    ''' </summary>
+    Private Function HayCostosImpresos(frm As frmRemito) As Boolean
+        Using hoja As New Bitmap(850, 1150), g As Graphics = Graphics.FromImage(hoja)
+            g.Clear(Color.White)
+            frm.DocumentoPrintPage(Nothing, New PrintPageEventArgs(g, New Rectangle(0, 0, 850, 1150), New Rectangle(0, 0, 850, 1150), Nothing))
+            For y = 760 To 1000 Step 2
+                For x = 0 To 849 Step 2
+                    If hoja.GetPixel(x, y).ToArgb() <> Color.White.ToArgb() Then Return True
+                Next
+            Next
+        End Using
+        Return False
+    End Function
+
+    <Fact>
+    Sub ElTotalDeCostosSeImprimeSoloSinDepositoNiAduana()
+        Reiniciar()
+        Dim flete As Integer = NuevoCosto("101", "FLETE", 1)
+        NuevoCostoRemito(NuevoRemito("INGRESO", "Acme"), flete, "20")
+        esModificacion = True
+        Dim frm As New frmRemito
+        frm.txtId.Text = "1"
+        Assert.True(HayCostosImpresos(frm))
+        frm.chkDeposito.Checked = True
+        Assert.False(HayCostosImpresos(frm))
+        frm.chkDeposito.Checked = False
+        frm.chkAduana.Checked = True
+        Assert.False(HayCostosImpresos(frm))
+    End Sub
+
+End Class
