@@ -27,9 +27,10 @@ Public Class frmRemito
     End Sub
 
     ''' <summary>
-    ''' An opened note shows its own costs whenever its number is set.
+    ''' An opened note shows its own costs whenever its number is set, and again when the form comes
+    ''' back to the front (after frmAdjuntarCosto, say).
     ''' </summary>
-    Private Sub txtId_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtId.TextChanged
+    Private Sub txtId_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtId.TextChanged, MyBase.Activated
         If esModificacion Then
             listaCostos = pcr.obtenerCostosPorRemito(leerRemito())
             mostrarCostos()

@@ -343,6 +343,7 @@ Public Class pRemito
                 remito.UsoElevador = dataset.Tables("consulta").Rows(i)("uso_elevador")
                 remito.Valor = dataset.Tables("consulta").Rows(i)("valor")
                 remito.Factura = dataset.Tables("consulta").Rows(i)("factura")
+                remito.Empresa = dataset.Tables("consulta").Rows(i)("empresa")
                 remito.Sector = dataset.Tables("consulta").Rows(i)("sector")
                 remito.PapIng = dataset.Tables("consulta").Rows(i)("pap_ing")
                 remito.PapFracIng = dataset.Tables("consulta").Rows(i)("pap_frac_ing")

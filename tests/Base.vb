@@ -29,7 +29,7 @@ Module Base
     ''' Saves a note through pRemito and returns its number.
     ''' </summary>
     Function NuevoRemito(tipo As String, sres As String, Optional numero As String = Nothing, Optional fecha As Date = Nothing) As Integer
-        Dim r As New Remito With {.Tipo = tipo, .Sres = sres, .Numero = numero, .Fecha = If(fecha = Nothing, Date.Today, fecha), .Referencia = "REF-" & sres}
+        Dim r As New Remito With {.Tipo = tipo, .Sres = sres, .Numero = numero, .Fecha = If(fecha = Nothing, Date.Today, fecha), .Referencia = "REF-" & sres, .Empresa = "ZF " & sres}
         Return New pRemito().ingresarRemito(r)
     End Function
 

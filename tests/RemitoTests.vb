@@ -40,7 +40,7 @@ Public Class RemitoTests
         lista.seleccionar()
 
         Dim frm As frmRemito = My.MyProject.Forms.frmRemito
-        Assert.Equal({"1", "Acme", "INGRESO", "REF-Acme"}, {frm.txtId.Text, frm.cboSres.Text, frm.cboTipo.Text, frm.txtReferencia.Text})
+        Assert.Equal({"1", "Acme", "INGRESO", "REF-Acme", "ZF Acme"}, {frm.txtId.Text, frm.cboSres.Text, frm.cboTipo.Text, frm.txtReferencia.Text, frm.cboEmpresa.Text})
         Assert.Equal("20", frm.dgvCostos.Rows(0).Cells("MONTO").Value)
         frm.txtReferencia.Text = "R-2"
         frm.dgvCostos.Rows(0).Cells("MONTO").Value = "30"
