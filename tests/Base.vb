@@ -40,6 +40,13 @@ Module Base
         Call New pCostoRemito().ingresarCostoRemito(numero, New List(Of CostoRemito) From {New CostoRemito With {.IdCosto = idCosto, .MontoReal = monto}})
     End Sub
 
+    ''' <summary>
+    ''' A control of the form by its name, for the forms that keep theirs private.
+    ''' </summary>
+    Function Ctl(Of T As Control)(frm As Form, nombre As String) As T
+        Return CType(frm.Controls.Find(nombre, True)(0), T)
+    End Function
+
     Function Ejecutar(sql As String, ParamArray valores() As Object) As Object
         Using cmd As New MySqlCommand(sql, connGlobal)
             For i = 0 To valores.Length - 1

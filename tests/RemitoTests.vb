@@ -36,7 +36,7 @@ Public Class RemitoTests
         Dim lista As New frmListaRemitos
         lista.Show()
         lista.CmdBuscarClick(Nothing, EventArgs.Empty)
-        CType(lista.Controls.Find("lstLista", True)(0), ListView).Items(0).Selected = True
+        Ctl(Of ListView)(lista, "lstLista").Items(0).Selected = True
         lista.seleccionar()
 
         Dim frm As frmRemito = My.MyProject.Forms.frmRemito
