@@ -1,7 +1,7 @@
 # Starts what IxraTec needs on this machine; source it (. ./servicios.sh) from the start command,
-# the tests and .ci/run. MariaDB on 127.0.0.1:33306 with database and user ixratec (src/schema.sql
-# loaded when the database is new), CUPS with the CUPS-PDF printer as default (the printer's
-# stand-in), and stubs/ (the xdg-open stand-in) on PATH.
+# the tests and .ci/run. MariaDB on 127.0.0.1:33306 with user ixratec and databases ixratec and
+# ixratec_pruebas (src/schema.sql loaded into each when it is new), CUPS with the CUPS-PDF printer
+# as default (the printer's stand-in), and stubs/ (the xdg-open stand-in) on PATH.
 RAIZ=$(cd "$(dirname "${BASH_SOURCE[0]}")" && pwd)
 export PATH="$RAIZ/stubs:$PATH"
 DB=${IXRATEC_DB:-/tmp/ixradb}
@@ -18,10 +18,13 @@ if ! mariadb-admin --no-defaults -uroot --socket=$DB/sock ping >/dev/null 2>&1; 
     sleep 0.2
   done
 fi
-if ! $SQL -e "use ixratec" 2>/dev/null; then
-  $SQL -e "CREATE DATABASE ixratec; CREATE USER IF NOT EXISTS 'ixratec'@'127.0.0.1' IDENTIFIED BY 'ixratec'; GRANT ALL ON ixratec.* TO 'ixratec'@'127.0.0.1';"
-  $SQL ixratec < "$RAIZ/src/schema.sql"
-fi
+# ixratec is the program's; the tests empty their own copy, ixratec_pruebas.
+for base in ixratec ixratec_pruebas; do
+  if ! $SQL -e "use $base" 2>/dev/null; then
+    $SQL -e "CREATE DATABASE $base; CREATE USER IF NOT EXISTS 'ixratec'@'127.0.0.1' IDENTIFIED BY 'ixratec'; GRANT ALL ON $base.* TO 'ixratec'@'127.0.0.1';"
+    $SQL $base < "$RAIZ/src/schema.sql"
+  fi
+done
 if ! { [ -f /run/cups/cupsd.pid ] && kill -0 "$(cat /run/cups/cupsd.pid)" 2>/dev/null; }; then
   /usr/sbin/cupsd
   for i in $(seq 50); do lpstat -r >/dev/null 2>&1 && break; sleep 0.2; done

@@ -11,14 +11,14 @@ Imports MySql.Data.MySqlClient
 Module Base
 
     ''' <summary>
-    ''' Connects as the start does, with the settings of the program's config, and empties every
-    ''' table but the schema's canon cost.
+    ''' Connects as the start does, with the settings of the program's config but on the tests' own
+    ''' database, and empties every table but the schema's canon cost.
     ''' </summary>
     Sub Reiniciar()
         ' frmListaRemitos leaves its culture on the thread; each test starts from the machine's.
         Threading.Thread.CurrentThread.CurrentCulture = Globalization.CultureInfo.InstalledUICulture
         Dim config = ConfigurationManager.OpenExeConfiguration(GetType(pConexion).Assembly.Location)
-        servidor = config.AppSettings.Settings("servidor").Value
+        servidor = New MySqlConnectionStringBuilder(config.AppSettings.Settings("servidor").Value) With {.Database = "ixratec_pruebas"}.ConnectionString
         remotoLocal = config.AppSettings.Settings("remotoLocal").Value
         Call New pConexion().ConectarBase()
         Ejecutar("delete from remito; delete from costo_remito; delete from cliente; delete from expiracion; delete from costos_adicionales where codigo<>'625'")
