@@ -42,7 +42,8 @@ Public Class GeneracionPDF
 
             ' FileShare.None makes the open fail if a viewer still holds the file. That failure
             ' goes to the Catch below.
-            writer = PdfWriter.GetInstance(document, New FileStream(ruta, FileMode.Create, FileAccess.Write, FileShare.None))
+            Dim salida As New FileStream(ruta, FileMode.Create, FileAccess.Write, FileShare.None)
+            writer = PdfWriter.GetInstance(document, salida)
             document.Open()
             cb = writer.DirectContent
             document.NewPage()
@@ -147,6 +148,9 @@ Public Class GeneracionPDF
             writer.Flush()
 
             document.Close()
+            ' iTextSharp.LGPLv2.Core leaves the stream open after Close, which would keep the next
+            ' PDF of this note from opening the same file.
+            salida.Close()
         Catch ex As Exception
             ' The partial file is removed so no half-written PDF stays on disk. The document is
             ' closed first to release the writer's stream; while that stream is open, Delete

@@ -91,7 +91,8 @@ Public Class Utilidades
 
         Try
             'CREAMOS EL LUGAR DE ORIGEN Y EL NOMBRE QUE TENDRA NUESTRO DOCUMENTO PDF
-            writer = PdfWriter.GetInstance(document, New FileStream(My.Application.Info.DirectoryPath & "\grafico.pdf", FileMode.Create, FileAccess.Write, FileShare.None))
+            Dim salida As New FileStream(My.Application.Info.DirectoryPath & "\grafico.pdf", FileMode.Create, FileAccess.Write, FileShare.None)
+            writer = PdfWriter.GetInstance(document, salida)
             document.Open()
 
             cb = writer.DirectContent
@@ -105,6 +106,9 @@ Public Class Utilidades
             cb.EndText()
             writer.Flush()
             document.Close()
+            ' iTextSharp.LGPLv2.Core leaves the stream open after Close, which would keep the next
+            ' call from opening grafico.pdf again.
+            salida.Close()
 
         Catch ex As Exception
             ' A failed run may leave a partly written file. The document is closed first so its

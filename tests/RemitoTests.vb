@@ -67,6 +67,32 @@ Public Class RemitoTests
         frm.Close()
     End Sub
 
+    <Fact>
+    Sub ElPdfLlevaLosCamposYCostosYSePuedeRepetir()
+        Reiniciar()
+        Dim flete As Integer = NuevoCosto("101", "FLETE", 1)
+        NuevoCostoRemito(NuevoRemito("INGRESO", "Acme"), flete, "20")
+        esModificacion = True
+        Dim frm As New frmRemito
+        frm.txtId.Text = "1"
+        frm.cboSres.Text = "Acme"
+        frm.txtReferencia.Text = "R-9"
+        Dim pdf As String = Path.GetDirectoryName(GetType(frmRemito).Assembly.Location) & "\Remitos\remito1.pdf"
+        File.Delete(pdf)
+        For vez = 1 To 2
+            Try
+                frm.CmdPDFClick(Nothing, EventArgs.Empty)
+            Catch ex As ComponentModel.Win32Exception
+                ' Handing the file to the opener fails under this machine's Mono.
+            End Try
+        Next
+        Dim texto As String = Process.Start(New ProcessStartInfo("pdftotext", "-layout """ & pdf & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True}).StandardOutput.ReadToEnd()
+        Assert.Contains("REFERENCIA: R-9", texto)
+        Assert.Contains("REMITO: 1", texto)
+        Assert.Matches("101 +FLETE +20", texto)
+        Assert.Contains("TOTAL: 20", texto)
+    End Sub
+
     ''' <summary>
     ''' Draws the page as the print handler does and tells whether anything lies where the cost
     ''' table and its total go.
