@@ -34,4 +34,50 @@ Public Class ClienteTests
         frm.Close()
     End Sub
 
+    <Fact>
+    Sub PideNombreRechazaRepetidosYPideSeleccion()
+        Reiniciar()
+        Dim frm As New frmCliente
+        frm.Show()
+        Assert.Equal({"Debe indicar un nombre"}, Mensajes(Sub() frm.CmdIngresarClick(Nothing, EventArgs.Empty)))
+        frm.txtNombre.Text = "Acme"
+        frm.CmdIngresarClick(Nothing, EventArgs.Empty)
+        frm.txtNombre.Text = "Acme"
+        Assert.Equal({"Ya existe ese cliente"}, Mensajes(Sub() frm.CmdIngresarClick(Nothing, EventArgs.Empty)))
+        Assert.Equal({"No hay items seleccionados"}, Mensajes(Sub() frm.CmdEliminarClick(Nothing, EventArgs.Empty)))
+        Assert.Equal({"No hay items seleccionados"}, Mensajes(Sub() frm.CmdModificarClick(Nothing, EventArgs.Empty)))
+        Assert.Equal(1, New pCliente().ListarClientes("").Count)
+        frm.Close()
+    End Sub
+
+    <Fact>
+    Sub ElCodigoDeAlmacenajeTraeDescripcionYMonto()
+        Reiniciar()
+        NuevoCosto("501", "ALMACENAJE GENERAL", 2, 12)
+        NuevoCosto("101", "FLETE", 3, 30)
+        Dim frm As New frmCliente
+        frm.Show()
+        Assert.Equal({"501"}, frm.cboCodAlma.Items.Cast(Of Object)().Select(Function(o) CStr(o)).ToArray())
+        frm.cboCodAlma.SelectedIndex = 0
+        Assert.Equal({"ALMACENAJE GENERAL", "12"}, {frm.lblCostoNombre.Text, frm.txtAlmaCotizado.Text})
+        frm.Close()
+    End Sub
+
+    <Fact>
+    Sub PClienteBuscaPorPrefijoPorNombreExactoYPorServicio()
+        Reiniciar()
+        Dim p As New pCliente
+        p.ingresarCliente(New Cliente("Beta", "", "", "", "", "", "", "", "", "", "", "", "", True, False))
+        p.ingresarCliente(New Cliente("Acme Sur", "", "", "", "", "", "", "", "", "", "", "", "", False, True))
+        p.ingresarCliente(New Cliente("Acme", "", "", "", "recibo@acme", "", "", "", "", "", "", "", "", True, True))
+        Assert.Equal({"Acme", "Acme Sur"}, p.ListarClientes("Acme").Select(Function(c) c.propNombre).ToArray())
+        Assert.Equal("recibo@acme", p.obtenerCliente("Acme").propMailRecibo)
+        Assert.Null(p.obtenerCliente("Acm"))
+        Assert.Equal({"Acme", "Beta"}, p.obtenerClientePorTipoRemito("ALMACENAJE").Select(Function(c) c.propNombre).ToArray())
+        Assert.Equal({"Acme", "Acme Sur"}, p.obtenerClientePorTipoRemito("CANON").Select(Function(c) c.propNombre).ToArray())
+        Dim id As Integer = p.obtenerCliente("Beta").propId
+        Assert.True(p.eliminarCliente(id))
+        Assert.Null(p.obtenerCliente("Beta"))
+    End Sub
+
 End Class
