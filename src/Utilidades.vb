@@ -340,7 +340,7 @@ Public Class Utilidades
         Dim p = New ProcessStartInfo()
         p.UseShellExecute = True
         p.FileName = ruta
-        Process.Start(p)
+        abrirArchivo(p)
 
 
     End Sub
@@ -539,7 +539,7 @@ Public Class Utilidades
         Dim p = New ProcessStartInfo()
         p.UseShellExecute = True
         p.FileName = ruta
-        Process.Start(p)
+        abrirArchivo(p)
 
     End Sub
 
@@ -655,9 +655,22 @@ Public Class Utilidades
             Dim p = New ProcessStartInfo()
             p.UseShellExecute = True
             p.FileName = ruta
-            Process.Start(p)
+            abrirArchivo(p)
         End Try
 
+    End Sub
+
+    ''' <summary>
+    ''' Starts p, which opens its file with the program the system links to it. Mono's shell execute
+    ''' runs no such program on Unix and throws, so there the file goes to the desktop's opener,
+    ''' xdg-open, by name.
+    ''' </summary>
+    Public Sub abrirArchivo(p As ProcessStartInfo)
+        If Environment.OSVersion.Platform = PlatformID.Unix Then
+            Process.Start("xdg-open", """" & p.FileName & """")
+        Else
+            Process.Start(p)
+        End If
     End Sub
 
     ''' <summary>

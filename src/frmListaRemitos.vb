@@ -444,7 +444,7 @@ Public Class frmListaRemitos
 
             ' This opens the file with the associated application. If that fails, the catch below
             ' shows the error.
-            Process.Start(sDirectorio)
+            Call New Utilidades().abrirArchivo(New ProcessStartInfo(sDirectorio))
             ''Finalizamos exportacion
         Catch ex As Exception
             ' The open-file case is recognised only by the word "access" in the exception message,

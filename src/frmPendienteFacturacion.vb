@@ -200,7 +200,7 @@ Public Class frmPendienteFacturacion
             write.Close()
         End Using
 
-        Process.Start(ubicacion)
+        Call New Utilidades().abrirArchivo(New ProcessStartInfo(ubicacion))
     End Sub
 
     Sub CmdBuscarClick(sender As Object, e As EventArgs) Handles cmdBuscar.Click

@@ -192,10 +192,7 @@ Public Class frmRemito
 
     Public Sub CmdPDFClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdPDF.Click
         Dim g As New GeneracionPDF
-        Dim p = New ProcessStartInfo()
-        p.UseShellExecute = True
-        p.FileName = g.crearPDF(leerRemito(), costosGrilla())
-        Process.Start(p)
+        Call New Utilidades().abrirArchivo(New ProcessStartInfo(g.crearPDF(leerRemito(), costosGrilla())))
     End Sub
 
     Public Sub CmdCostosClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdCostos.Click

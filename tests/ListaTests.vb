@@ -77,8 +77,7 @@ Public Class ListaTests
         frm.CmdBuscarClick(Nothing, EventArgs.Empty)
         Dim carpeta As String = Path.Combine(Application.StartupPath, "PlanillasExcelExport")
         Dim antes = If(Directory.Exists(carpeta), Directory.GetFiles(carpeta), {})
-        ' Handing the file to the opener fails under this machine's Mono; the form says so.
-        Mensajes(Sub() frm.CmdExcelClick(Nothing, EventArgs.Empty))
+        Assert.Empty(Mensajes(Sub() frm.CmdExcelClick(Nothing, EventArgs.Empty)))
         Dim lineas() As String = File.ReadAllLines(Directory.GetFiles(carpeta).Except(antes).Single())
         Assert.StartsWith("DESDE ", lineas(0))
         Assert.Equal(Lista(frm).Columns.Cast(Of ColumnHeader)().Select(Function(c) c.Text), lineas(1).TrimEnd(vbTab).Split(vbTab))

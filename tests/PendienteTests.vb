@@ -89,15 +89,11 @@ Public Class PendienteTests
     End Sub
 
     ''' <summary>
-    ''' Runs an export and returns the text of the file it wrote into the working folder. Handing
-    ''' the file to the opener fails under this machine's Mono, so that Win32Exception is let by.
+    ''' Runs an export and returns the file it wrote into the working folder.
     ''' </summary>
     Private Function Exportado(exportar As Action, patron As String) As String
         Dim antes = Directory.GetFiles(Environment.CurrentDirectory)
-        Try
-            exportar()
-        Catch ex As ComponentModel.Win32Exception
-        End Try
+        exportar()
         Return Directory.GetFiles(Environment.CurrentDirectory).Except(antes).Single(Function(f) f Like patron)
     End Function
 

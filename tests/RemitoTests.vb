@@ -80,11 +80,7 @@ Public Class RemitoTests
         Dim pdf As String = Path.GetDirectoryName(GetType(frmRemito).Assembly.Location) & "\Remitos\remito1.pdf"
         File.Delete(pdf)
         For vez = 1 To 2
-            Try
-                frm.CmdPDFClick(Nothing, EventArgs.Empty)
-            Catch ex As ComponentModel.Win32Exception
-                ' Handing the file to the opener fails under this machine's Mono.
-            End Try
+            frm.CmdPDFClick(Nothing, EventArgs.Empty)
         Next
         Dim texto As String = Process.Start(New ProcessStartInfo("pdftotext", "-layout """ & pdf & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True}).StandardOutput.ReadToEnd()
         Assert.Contains("REFERENCIA: R-9", texto)

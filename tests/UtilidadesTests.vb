@@ -5,15 +5,11 @@ Public Class UtilidadesTests
     End Function
 
     ''' <summary>
-    ''' Runs a PDF writer and returns the new file in the working folder that ends as patron. Handing
-    ''' it to the opener fails under this machine's Mono, so that Win32Exception is let by.
+    ''' Runs a PDF writer and returns the new file in the working folder that ends as patron.
     ''' </summary>
     Private Function Escrito(escribir As Action, patron As String) As String
         Dim antes = Directory.GetFiles(Environment.CurrentDirectory)
-        Try
-            escribir()
-        Catch ex As ComponentModel.Win32Exception
-        End Try
+        escribir()
         Return Directory.GetFiles(Environment.CurrentDirectory).Except(antes).Single(Function(f) f Like patron)
     End Function
 
