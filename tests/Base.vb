@@ -47,6 +47,26 @@ Module Base
         Return CType(frm.Controls.Find(nombre, True)(0), T)
     End Function
 
+    ''' <summary>
+    ''' The cells of one column of a grid, as text.
+    ''' </summary>
+    Function Columna(grilla As DataGridView, cual As Object) As String()
+        Return Enumerable.Range(0, grilla.RowCount).Select(Function(i) Convert.ToString(grilla.Rows(i).Cells(cual).Value)).ToArray()
+    End Function
+
+    ''' <summary>
+    ''' Runs escribir and returns the one new file of the working folder whose name is like patron.
+    ''' </summary>
+    Function ArchivoNuevo(escribir As Action, patron As String) As String
+        Dim antes = Directory.GetFiles(Environment.CurrentDirectory)
+        escribir()
+        Return Directory.GetFiles(Environment.CurrentDirectory).Except(antes).Single(Function(f) f Like patron)
+    End Function
+
+    Function TextoPdf(pdf As String) As String
+        Return Process.Start(New ProcessStartInfo("pdftotext", "-layout """ & pdf & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True}).StandardOutput.ReadToEnd()
+    End Function
+
     Function Ejecutar(sql As String, ParamArray valores() As Object) As Object
         Using cmd As New MySqlCommand(sql, connGlobal)
             For i = 0 To valores.Length - 1

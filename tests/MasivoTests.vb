@@ -9,7 +9,7 @@ Public Class MasivoTests
     End Function
 
     Private Function Columna(frm As Form, indice As Integer) As String()
-        Return Enumerable.Range(0, Grilla(frm).RowCount).Select(Function(i) Convert.ToString(Grilla(frm).Rows(i).Cells(indice).Value)).ToArray()
+        Return Base.Columna(Grilla(frm), indice)
     End Function
 
     <Fact>

@@ -23,7 +23,7 @@ Public Class PendienteTests
     End Function
 
     Private Function Columna(frm As frmPendienteFacturacion, nombre As String) As String()
-        Return Enumerable.Range(0, Lista(frm).RowCount).Select(Function(i) Convert.ToString(Lista(frm).Rows(i).Cells(nombre).Value)).ToArray()
+        Return Base.Columna(Lista(frm), nombre)
     End Function
 
     Private Function Fila(frm As frmPendienteFacturacion, numero As Integer) As DataGridViewRow
@@ -88,24 +88,15 @@ Public Class PendienteTests
         frm.Close()
     End Sub
 
-    ''' <summary>
-    ''' Runs an export and returns the file it wrote into the working folder.
-    ''' </summary>
-    Private Function Exportado(exportar As Action, patron As String) As String
-        Dim antes = Directory.GetFiles(Environment.CurrentDirectory)
-        exportar()
-        Return Directory.GetFiles(Environment.CurrentDirectory).Except(antes).Single(Function(f) f Like patron)
-    End Function
-
     <Fact>
     Sub ExportaLaPlanillaPdfYElCsv()
         Dim frm As frmPendienteFacturacion = Preparar()
-        Dim pdf As String = Exportado(Sub() frm.CmdPDFClick(Nothing, EventArgs.Empty), "*PlanillaFacturacion.pdf")
-        Dim texto = Process.Start(New ProcessStartInfo("pdftotext", "-layout """ & pdf & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True}).StandardOutput.ReadToEnd()
+        Dim pdf As String = ArchivoNuevo(Sub() frm.CmdPDFClick(Nothing, EventArgs.Empty), "*PlanillaFacturacion.pdf")
+        Dim texto As String = TextoPdf(pdf)
         Assert.Contains("Planilla de facturación", texto)
         Assert.Equal(4, texto.Split({vbLf}, StringSplitOptions.None).Count(Function(l) l.Contains("REF-")))
 
-        Dim csv() As String = File.ReadAllLines(Exportado(Sub() frm.CmdExportarClick(Nothing, EventArgs.Empty), "*reporteFacturacion.csv"))
+        Dim csv() As String = File.ReadAllLines(ArchivoNuevo(Sub() frm.CmdExportarClick(Nothing, EventArgs.Empty), "*reporteFacturacion.csv"))
         Assert.StartsWith("FACTURADO;NUMERO;TIPO;", csv(0))
         Assert.Equal(5, csv.Length)
         Assert.StartsWith("NO;2;INGRESO;", csv(3))

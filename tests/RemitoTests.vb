@@ -67,14 +67,21 @@ Public Class RemitoTests
         frm.Close()
     End Sub
 
-    <Fact>
-    Sub ElPdfLlevaLosCamposYCostosYSePuedeRepetir()
+    ''' <summary>
+    ''' The form on INGRESO 1 of Acme, opened, with a freight cost of 20.
+    ''' </summary>
+    Private Function RemitoAbierto() As frmRemito
         Reiniciar()
-        Dim flete As Integer = NuevoCosto("101", "FLETE", 1)
-        NuevoCostoRemito(NuevoRemito("INGRESO", "Acme"), flete, "20")
+        NuevoCostoRemito(NuevoRemito("INGRESO", "Acme"), NuevoCosto("101", "FLETE", 1), "20")
         esModificacion = True
         Dim frm As New frmRemito
         frm.txtId.Text = "1"
+        Return frm
+    End Function
+
+    <Fact>
+    Sub ElPdfLlevaLosCamposYCostosYSePuedeRepetir()
+        Dim frm As frmRemito = RemitoAbierto()
         frm.cboSres.Text = "Acme"
         frm.txtReferencia.Text = "R-9"
         Dim pdf As String = Path.GetDirectoryName(GetType(frmRemito).Assembly.Location) & "\Remitos\remito1.pdf"
@@ -82,7 +89,7 @@ Public Class RemitoTests
         For vez = 1 To 2
             frm.CmdPDFClick(Nothing, EventArgs.Empty)
         Next
-        Dim texto As String = Process.Start(New ProcessStartInfo("pdftotext", "-layout """ & pdf & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True}).StandardOutput.ReadToEnd()
+        Dim texto As String = TextoPdf(pdf)
         Assert.Contains("REFERENCIA: R-9", texto)
         Assert.Contains("REMITO: 1", texto)
         Assert.Matches("101 +FLETE +20", texto)
@@ -108,12 +115,7 @@ Public Class RemitoTests
 
     <Fact>
     Sub ElTotalDeCostosSeImprimeSoloSinDepositoNiAduana()
-        Reiniciar()
-        Dim flete As Integer = NuevoCosto("101", "FLETE", 1)
-        NuevoCostoRemito(NuevoRemito("INGRESO", "Acme"), flete, "20")
-        esModificacion = True
-        Dim frm As New frmRemito
-        frm.txtId.Text = "1"
+        Dim frm As frmRemito = RemitoAbierto()
         Assert.True(HayCostosImpresos(frm))
         frm.chkDeposito.Checked = True
         Assert.False(HayCostosImpresos(frm))

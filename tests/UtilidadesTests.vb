@@ -1,18 +1,5 @@
 Public Class UtilidadesTests
 
-    Private Function Texto(pdf As String) As String
-        Return Process.Start(New ProcessStartInfo("pdftotext", "-layout """ & pdf & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True}).StandardOutput.ReadToEnd()
-    End Function
-
-    ''' <summary>
-    ''' Runs a PDF writer and returns the new file in the working folder that ends as patron.
-    ''' </summary>
-    Private Function Escrito(escribir As Action, patron As String) As String
-        Dim antes = Directory.GetFiles(Environment.CurrentDirectory)
-        escribir()
-        Return Directory.GetFiles(Environment.CurrentDirectory).Except(antes).Single(Function(f) f Like patron)
-    End Function
-
     <Fact>
     Sub LaPlanillaDeFletesCortaTextosLargosYPasaDePagina()
         Dim fletes As New List(Of PresupuestoFlete)
@@ -21,8 +8,8 @@ Public Class UtilidadesTests
                        .propTipoCamion = "Semi", .propKilos = "1200", .propCantBultos = "4", .propClienteOrigen = "Origen", .propClienteDestino = "Destino",
                        .propFolio = "F" & i, .propDescripcion = "Descripcion", .propChofer = "Chofer", .propMatricula = "ABC" & i})
         Next
-        Dim pdf As String = Escrito(Sub() Call New Utilidades().crearPDFPlanilla(fletes, "14-12-2026", "20-12-2026"), "*-semana-del-14-12-2026.pdf")
-        Dim paginas() As String = Texto(pdf).Split(ChrW(12))
+        Dim pdf As String = ArchivoNuevo(Sub() Call New Utilidades().crearPDFPlanilla(fletes, "14-12-2026", "20-12-2026"), "*-semana-del-14-12-2026.pdf")
+        Dim paginas() As String = TextoPdf(pdf).Split(ChrW(12))
         Assert.Contains("SEMANA DEL 14-12-2026 AL 20-12-2026", paginas(0))
         Assert.Contains("Cliente con nom...", paginas(0))
         Assert.Contains("ABC1" & vbLf, paginas(0).Replace(" ", ""))
@@ -33,9 +20,9 @@ Public Class UtilidadesTests
     <Fact>
     Sub ElRemitoSobrePlantillaYElGraficoSeEscribenEnPdf()
         Dim valores() As String = Enumerable.Range(1, 19).Select(Function(i) "V" & i & "X").ToArray()
-        Dim pdf As String = Escrito(Sub() Call New Utilidades().crearRemito(valores(0), valores(1), valores(2), valores(3), valores(4), valores(5), valores(6), valores(7), valores(8), valores(9),
+        Dim pdf As String = ArchivoNuevo(Sub() Call New Utilidades().crearRemito(valores(0), valores(1), valores(2), valores(3), valores(4), valores(5), valores(6), valores(7), valores(8), valores(9),
                                                                        valores(10), valores(11), valores(12), valores(13), valores(14), valores(15), valores(16), valores(17), valores(18)), "*Remito.pdf")
-        Dim contenido As String = Texto(pdf)
+        Dim contenido As String = TextoPdf(pdf)
         ' The code draws descRem and not its descripcion argument, the sixth.
         Assert.All(valores.Where(Function(v) v <> "V6X"), Sub(v) Assert.Contains(v, contenido))
 
