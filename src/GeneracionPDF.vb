@@ -38,11 +38,12 @@ Public Class GeneracionPDF
         ' Id.
         Dim ruta As String = My.Application.Info.DirectoryPath & "\Remitos\remito" & r.Id & ".pdf"
         Dim totalCostosAdicionales As Double
+        Dim salida As FileStream = Nothing
         Try
 
             ' FileShare.None makes the open fail if a viewer still holds the file. That failure
             ' goes to the Catch below.
-            Dim salida As New FileStream(ruta, FileMode.Create, FileAccess.Write, FileShare.None)
+            salida = New FileStream(ruta, FileMode.Create, FileAccess.Write, FileShare.None)
             writer = PdfWriter.GetInstance(document, salida)
             document.Open()
             cb = writer.DirectContent
@@ -148,9 +149,6 @@ Public Class GeneracionPDF
             writer.Flush()
 
             document.Close()
-            ' iTextSharp.LGPLv2.Core leaves the stream open after Close, which would keep the next
-            ' PDF of this note from opening the same file.
-            salida.Close()
         Catch ex As Exception
             ' The partial file is removed so no half-written PDF stays on disk. The document is
             ' closed first to release the writer's stream; while that stream is open, Delete
@@ -166,6 +164,9 @@ Public Class GeneracionPDF
                 End Try
             End If
         Finally
+            ' iTextSharp.LGPLv2.Core leaves the stream open after Close, or after a Close that
+            ' throws, which would keep the next PDF of this note from opening the same file.
+            If salida IsNot Nothing Then salida.Close()
             cb = Nothing
             writer = Nothing
             document = Nothing

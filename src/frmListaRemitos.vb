@@ -328,6 +328,8 @@ Public Class frmListaRemitos
         ' DropDown lets any client name from the row be shown.
         frmRemito.cboSres.DropDownStyle = ComboBoxStyle.DropDown
         frmRemito.cboSres.Text = lstLista.Items(lstLista.SelectedIndices(0)).SubItems(2).Text
+        ' Emptied first, so that the same note opened again reads its costs again.
+        frmRemito.txtId.Text = ""
         frmRemito.txtId.Text = lstLista.Items(lstLista.SelectedIndices(0)).SubItems(3).Text
         frmRemito.txtDua.Text = lstLista.Items(lstLista.SelectedIndices(0)).SubItems(4).Text
         frmRemito.txtFactura.Text = lstLista.Items(lstLista.SelectedIndices(0)).SubItems(5).Text

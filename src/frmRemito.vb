@@ -27,10 +27,11 @@ Public Class frmRemito
     End Sub
 
     ''' <summary>
-    ''' An opened note shows its own costs whenever its number is set, and again when the form comes
-    ''' back to the front (after frmAdjuntarCosto, say).
+    ''' An opened note shows its own costs whenever its number is set, and keeps its tipo, which
+    ''' finds it when it is saved or deleted.
     ''' </summary>
-    Private Sub txtId_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtId.TextChanged, MyBase.Activated
+    Private Sub txtId_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtId.TextChanged
+        cboTipo.Enabled = Not esModificacion
         If esModificacion Then
             listaCostos = pcr.obtenerCostosPorRemito(leerRemito())
             mostrarCostos()
@@ -50,16 +51,17 @@ Public Class frmRemito
     Sub mostrarCostos()
         dgvCostos.Rows.Clear()
         For Each c As CostoRemito In listaCostos
-            dgvCostos.Rows.Add(c.CodigoCosto, c.Costo, c.MontoReal)
+            dgvCostos.Rows(dgvCostos.Rows.Add(c.CodigoCosto, c.Costo, c.MontoReal)).Tag = c
         Next
     End Sub
 
     ''' <summary>
-    ''' The costs with the amounts as the grid holds them now.
+    ''' The costs with the amounts as the grid holds them now. Each row carries its cost in its Tag,
+    ''' so an amount reaches its own cost in whatever order the rows are.
     ''' </summary>
     Function costosGrilla() As List(Of CostoRemito)
-        For i As Integer = 0 To listaCostos.Count - 1
-            listaCostos(i).MontoReal = "" & dgvCostos.Rows(i).Cells("MONTO").Value
+        For Each fila As DataGridViewRow In dgvCostos.Rows
+            CType(fila.Tag, CostoRemito).MontoReal = "" & fila.Cells("MONTO").Value
         Next
         Return listaCostos
     End Function
@@ -172,6 +174,9 @@ Public Class frmRemito
         If txtId.Text = "" Then
             MessageBox.Show("No hay remito para eliminar", "", MessageBoxButtons.OK, MessageBoxIcon.Error)
         ElseIf MessageBox.Show("Realmente desea eliminar el remito?", "", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
+            For Each c As CostoRemito In pcr.obtenerCostosPorRemito(leerRemito())
+                pcr.eliminarCostoRemito(c.Id)
+            Next
             pr.eliminarRemito(txtId.Text, cboTipo.Text)
             vaciarCampos()
         End If
@@ -191,13 +196,29 @@ Public Class frmRemito
     End Sub
 
     Public Sub CmdPDFClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdPDF.Click
-        Dim g As New GeneracionPDF
-        Call New Utilidades().abrirArchivo(New ProcessStartInfo(g.crearPDF(leerRemito(), costosGrilla())))
+        Try
+            Dim g As New GeneracionPDF
+            Call New Utilidades().abrirArchivo(New ProcessStartInfo(g.crearPDF(leerRemito(), costosGrilla())))
+        Catch ex As Exception
+            MessageBox.Show("ERROR! " & ex.Message, "", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End Try
     End Sub
 
+    ''' <summary>
+    ''' Attaches costs in a dialog of its own, then shows the note's costs again with the amounts
+    ''' that were typed and not saved yet.
+    ''' </summary>
     Public Sub CmdCostosClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdCostos.Click
-        frmAdjuntarCosto.Show()
-        frmAdjuntarCosto.cboRemito.Text = txtId.Text
+        Dim escritos As List(Of CostoRemito) = costosGrilla()
+        Using frm As New frmAdjuntarCosto
+            frm.cboRemito.Text = txtId.Text
+            frm.ShowDialog()
+        End Using
+        txtId_TextChanged(sender, e)
+        For Each c As CostoRemito In listaCostos
+            c.MontoReal = If(escritos.Find(Function(x) x.Id = c.Id)?.MontoReal, c.MontoReal)
+        Next
+        mostrarCostos()
     End Sub
 
 End Class

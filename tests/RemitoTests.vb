@@ -29,10 +29,11 @@ Public Class RemitoTests
     End Sub
 
     <Fact>
-    Sub UnRemitoAbiertoDesdeLaListaConservaSuNumero()
+    Sub UnRemitoAbiertoDesdeLaListaConservaSuNumeroSuTipoYElCostoDeCadaFila()
         Reiniciar()
         Dim flete As Integer = NuevoCosto("101", "FLETE", 1)
         NuevoCostoRemito(NuevoRemito("INGRESO", "Acme"), flete, "20")
+        NuevoCostoRemito(1, NuevoCosto("102", "ESTIBA", 1), "40")
         Dim lista As New frmListaRemitos
         lista.Show()
         lista.CmdBuscarClick(Nothing, EventArgs.Empty)
@@ -41,16 +42,22 @@ Public Class RemitoTests
 
         Dim frm As frmRemito = My.MyProject.Forms.frmRemito
         Assert.Equal({"1", "Acme", "INGRESO", "REF-Acme", "ZF Acme"}, {frm.txtId.Text, frm.cboSres.Text, frm.cboTipo.Text, frm.txtReferencia.Text, frm.cboEmpresa.Text})
-        Assert.Equal("20", frm.dgvCostos.Rows(0).Cells("MONTO").Value)
+        Assert.False(frm.cboTipo.Enabled)
+        frm.dgvCostos.Sort(frm.DESCRIPCION, ComponentModel.ListSortDirection.Ascending)
+        Assert.Equal({"ESTIBA", "FLETE"}, Columna(frm.dgvCostos, "DESCRIPCION"))
         frm.txtReferencia.Text = "R-2"
-        frm.dgvCostos.Rows(0).Cells("MONTO").Value = "30"
+        frm.dgvCostos.Rows(1).Cells("MONTO").Value = "30"
         Mensajes(Sub() frm.CmdGuardarClick(Nothing, EventArgs.Empty))
 
         Assert.Equal("1", frm.txtId.Text)
-        Dim guardado As Remito = New pRemito().obtenerRemitoPorId("1", False)
-        Assert.Equal("R-2", guardado.Referencia)
-        Assert.Equal(30.0, guardado.TotalCostos)
+        Assert.Equal("R-2", New pRemito().obtenerRemitoPorId("1", False).Referencia)
+        Assert.Equal("30", Ejecutar("select monto_personalizado from costo_remito where id_costo=@p0", flete))
         Assert.Equal(1, New pRemito().obtenerRemitos("", "", "", "", "TODOS").Count)
+        NuevoCostoRemito(1, flete, "5")
+        lista.seleccionar()
+        Assert.Equal(3, frm.dgvCostos.RowCount)
+        frm.vaciarCampos()
+        Assert.True(frm.cboTipo.Enabled)
         frm.Close()
         lista.Close()
     End Sub
@@ -80,20 +87,52 @@ Public Class RemitoTests
     End Function
 
     <Fact>
-    Sub ElPdfLlevaLosCamposYCostosYSePuedeRepetir()
+    Sub ElPdfLlevaLosCamposYCostosYSePuedeRepetirTrasUnError()
         Dim frm As frmRemito = RemitoAbierto()
         frm.cboSres.Text = "Acme"
         frm.txtReferencia.Text = "R-9"
         Dim pdf As String = Path.GetDirectoryName(GetType(frmRemito).Assembly.Location) & "\Remitos\remito1.pdf"
         File.Delete(pdf)
+        frm.dgvCostos.Rows(0).Cells("MONTO").Value = ""
+        Assert.StartsWith("ERROR!", Mensajes(Sub() frm.CmdPDFClick(Nothing, EventArgs.Empty)).Single())
+        frm.dgvCostos.Rows(0).Cells("MONTO").Value = "20"
         For vez = 1 To 2
             frm.CmdPDFClick(Nothing, EventArgs.Empty)
+            Dim texto As String = TextoPdf(pdf)
+            Assert.Contains("REFERENCIA: R-9", texto)
+            Assert.Contains("REMITO: 1", texto)
+            Assert.Matches("101 +FLETE +20", texto)
+            Assert.Contains("TOTAL: 20", texto)
         Next
-        Dim texto As String = TextoPdf(pdf)
-        Assert.Contains("REFERENCIA: R-9", texto)
-        Assert.Contains("REMITO: 1", texto)
-        Assert.Matches("101 +FLETE +20", texto)
-        Assert.Contains("TOTAL: 20", texto)
+    End Sub
+
+    <Fact>
+    Sub LosCostosAdjuntadosSeVenAlVolverSinPerderLoEscrito()
+        Dim frm As frmRemito = RemitoAbierto()
+        NuevoCosto("102", "ESTIBA", 1)
+        frm.dgvCostos.Rows(0).Cells("MONTO").Value = "77"
+        Dim reloj As New Timer With {.Interval = 50}
+        AddHandler reloj.Tick, Sub()
+                                   For Each adjuntar In Application.OpenForms.OfType(Of frmAdjuntarCosto)().ToList()
+                                       reloj.Stop()
+                                       adjuntar.cboCosto.SelectedIndex = adjuntar.cboCosto.Items.IndexOf("102 - ESTIBA")
+                                       adjuntar.txtMonto.Text = "40"
+                                       adjuntar.CmdAgregarClick(Nothing, EventArgs.Empty)
+                                       adjuntar.Close()
+                                   Next
+                               End Sub
+        reloj.Start()
+        frm.CmdCostosClick(Nothing, EventArgs.Empty)
+        reloj.Dispose()
+        Assert.Equal({"77", "40"}, Columna(frm.dgvCostos, "MONTO"))
+    End Sub
+
+    <Fact>
+    Sub EliminarBorraElRemitoYSusCostos()
+        Dim frm As frmRemito = RemitoAbierto()
+        frm.cboTipo.Text = "INGRESO"
+        Mensajes(Sub() frm.CmdEliminarClick(Nothing, EventArgs.Empty), DialogResult.Yes)
+        Assert.Equal({0L, 0L}, {Ejecutar("select count(*) from remito"), Ejecutar("select count(*) from costo_remito")})
     End Sub
 
     ''' <summary>
