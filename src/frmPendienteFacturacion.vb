@@ -187,9 +187,8 @@ Public Class frmPendienteFacturacion
                 ' line.
                 r.Descripcion = Replace(Replace(r.Descripcion, vbLf, ". "), vbCr, " .")
 
-                ' TOTAL_GASTOS is read from grid row i while the rest comes from listaRemitos(i),
-                ' so both must be in the same order.
-                line &= vbCrLf & factura & ";" & r.Id.ToString() & ";" & r.Tipo & ";" & r.Fecha & ";" & r.Sres & ";" & r.Dua & ";" & r.Factura & ";" & lstLista.Item("TOTAL_GASTOS", index).Value.ToString & ";" & r.Referencia & ";" & r.Descripcion & ";" & r.Destino & ";" & r.Bultos & ";" & r.Matricula & ";" & r.Nombre & ";" & r.PersonalCarga
+                ' TOTAL_GASTOS is the note's own total, the value cargarDatosLista shows in the grid.
+                line &= vbCrLf & factura & ";" & r.Id.ToString() & ";" & r.Tipo & ";" & r.Fecha & ";" & r.Sres & ";" & r.Dua & ";" & r.Factura & ";" & r.TotalCostos.ToString & ";" & r.Referencia & ";" & r.Descripcion & ";" & r.Destino & ";" & r.Bultos & ";" & r.Matricula & ";" & r.Nombre & ";" & r.PersonalCarga
             Next
 
 

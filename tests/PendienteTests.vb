@@ -89,7 +89,7 @@ Public Class PendienteTests
     End Sub
 
     <Fact>
-    Sub ExportaLaPlanillaPdfYElCsv()
+    Sub ExportaLaPlanillaPdfYElCsvConElTotalDeCadaRemito()
         Dim frm As frmPendienteFacturacion = Preparar()
         Dim pdf As String = ArchivoNuevo(Sub() frm.CmdPDFClick(Nothing, EventArgs.Empty), "*PlanillaFacturacion.pdf")
         Dim texto As String = TextoPdf(pdf)
@@ -101,6 +101,11 @@ Public Class PendienteTests
         Assert.Equal(5, csv.Length)
         Assert.StartsWith("NO;2;INGRESO;", csv(3))
         Assert.Contains(";30;REF-Acme;", csv(3))
+        ' After the tipo filter and after ACTUALIZAR, the grid no longer holds the listed notes.
+        Ctl(Of Control)(frm, "cboTipo").Text = "EGRESO"
+        Assert.Contains(";30;REF-Acme;", File.ReadAllLines(ArchivoNuevo(Sub() frm.CmdExportarClick(Nothing, EventArgs.Empty), "*reporteFacturacion.csv"))(3))
+        Mensajes(Sub() frm.Button2Click(Nothing, EventArgs.Empty))
+        Assert.Contains(";30;REF-Acme;", File.ReadAllLines(ArchivoNuevo(Sub() frm.CmdExportarClick(Nothing, EventArgs.Empty), "*reporteFacturacion.csv"))(3))
         frm.Close()
     End Sub
 
