@@ -1,90 +1,164 @@
 Imports MySql.Data.MySqlClient
 
 ''' <summary>
-''' Data access for the cliente table. As in pRemito, every method shares one command, adapter and
-''' DataSet on connGlobal, clearing the parameters and resetting the DataSet before it runs.
+''' Data access for the cliente table. All methods share one command, adapter and dataset, so each
+''' call clears the parameters and resets the dataset before reuse. Text fields are sent as "" when
+''' Nothing, since their columns take no NULL.
 ''' </summary>
 Public Class pCliente
 
-    Dim command As New MySqlCommand
-    Dim da As New MySqlDataAdapter
-    Dim dataset As New DataSet
-
-    Private Function consultar(sentencia As String, ParamArray valores() As Object) As List(Of Cliente)
-        dataset.Reset()
-        command.Connection = connGlobal
-        command.CommandText = sentencia
-        command.Parameters.Clear()
-        For i = 0 To valores.Length - 1
-            command.Parameters.AddWithValue("@p" & i, valores(i))
-        Next
-        da.SelectCommand = command
-        da.Fill(dataset, "cliente")
-
-        Dim lista As New List(Of Cliente)
-        ' An insert, update or delete fills no table.
-        If Not dataset.Tables.Contains("cliente") Then Return lista
-        For Each fila As DataRow In dataset.Tables("cliente").Rows
-            Dim c As New Cliente(fila("nombre"), fila("direccion"), fila("telefono"), fila("mail"), fila("mail_recibo"), fila("mensaje"), fila("km"), fila("dir_doc"), fila("ciudad"), fila("cod_alma"), fila("alma_cotizado"), fila("seguro_cotizado"), fila("importe_canon"), fila("almacenamiento"), fila("canon"))
-            c.propId = fila("id")
-            lista.Add(c)
-        Next
-        dataset.Reset()
-        Return lista
-    End Function
+    Private command As New MySqlCommand
+    Private da As New MySqlDataAdapter
+    Private dataset As New DataSet
 
     ''' <summary>
     ''' Clients whose name starts with nombre, by name; an empty nombre lists them all.
     ''' </summary>
-    Public Function ListarClientes(nombre As String) As List(Of Cliente)
-        Return consultar("select * from cliente where nombre like @p0 order by nombre", nombre & "%")
+    Public Function ListarClientes(nombre As String)
+        dataset.Reset()
+        command.Connection = connGlobal
+        command.Parameters.Clear()
+        command.CommandText = "select * from cliente where nombre like @nombre order by nombre"
+        command.Parameters.AddWithValue("@nombre", nombre & "%")
+        da.SelectCommand = command
+        da.Fill(dataset, "cliente")
+        Dim lista As New List(Of Cliente)
+        Dim c As Cliente
+        For i = 0 To dataset.Tables("cliente").Rows.Count - 1
+            c = New Cliente(dataset.Tables("cliente").Rows(i)("nombre"), dataset.Tables("cliente").Rows(i)("direccion"), dataset.Tables("cliente").Rows(i)("telefono"),
+                            dataset.Tables("cliente").Rows(i)("mail"), dataset.Tables("cliente").Rows(i)("mail_recibo"), dataset.Tables("cliente").Rows(i)("mensaje"),
+                            dataset.Tables("cliente").Rows(i)("km"), dataset.Tables("cliente").Rows(i)("dir_doc"), dataset.Tables("cliente").Rows(i)("ciudad"),
+                            dataset.Tables("cliente").Rows(i)("cod_alma"), dataset.Tables("cliente").Rows(i)("alma_cotizado"), dataset.Tables("cliente").Rows(i)("seguro_cotizado"),
+                            dataset.Tables("cliente").Rows(i)("importe_canon"), dataset.Tables("cliente").Rows(i)("almacenamiento"), dataset.Tables("cliente").Rows(i)("canon"))
+            c.propId = dataset.Tables("cliente").Rows(i)("id")
+            lista.Add(c)
+        Next
+        Return lista
     End Function
 
     ''' <summary>
     ''' The client of exactly that name, or Nothing.
     ''' </summary>
-    Public Function obtenerCliente(nombre As String) As Cliente
-        Return consultar("select * from cliente where nombre=@p0", nombre).FirstOrDefault()
+    Public Function obtenerCliente(nombre As String)
+        dataset.Reset()
+        command.Connection = connGlobal
+        command.Parameters.Clear()
+        command.CommandText = "select * from cliente where nombre=@nombre"
+        command.Parameters.AddWithValue("@nombre", nombre)
+        da.SelectCommand = command
+        da.Fill(dataset, "cliente")
+        Dim c As Cliente = Nothing
+        For i = 0 To dataset.Tables("cliente").Rows.Count - 1
+            c = New Cliente(dataset.Tables("cliente").Rows(i)("nombre"), dataset.Tables("cliente").Rows(i)("direccion"), dataset.Tables("cliente").Rows(i)("telefono"),
+                            dataset.Tables("cliente").Rows(i)("mail"), dataset.Tables("cliente").Rows(i)("mail_recibo"), dataset.Tables("cliente").Rows(i)("mensaje"),
+                            dataset.Tables("cliente").Rows(i)("km"), dataset.Tables("cliente").Rows(i)("dir_doc"), dataset.Tables("cliente").Rows(i)("ciudad"),
+                            dataset.Tables("cliente").Rows(i)("cod_alma"), dataset.Tables("cliente").Rows(i)("alma_cotizado"), dataset.Tables("cliente").Rows(i)("seguro_cotizado"),
+                            dataset.Tables("cliente").Rows(i)("importe_canon"), dataset.Tables("cliente").Rows(i)("almacenamiento"), dataset.Tables("cliente").Rows(i)("canon"))
+            c.propId = dataset.Tables("cliente").Rows(i)("id")
+        Next
+        Return c
     End Function
 
     ''' <summary>
-    ''' ALMACENAJE gives the clients with storage set, CANON those with canon set.
+    ''' ALMACENAJE gives the clients with storage set, CANON those with canon set, by name.
     ''' </summary>
-    Public Function obtenerClientePorTipoRemito(tipo As String) As List(Of Cliente)
-        Dim columna As String = If(tipo = "CANON", "canon", "almacenamiento")
-        Return consultar("select * from cliente where " & columna & "=1 order by nombre")
+    Public Function obtenerClientePorTipoRemito(tipo As String)
+        dataset.Reset()
+        command.Connection = connGlobal
+        command.Parameters.Clear()
+        If tipo = "CANON" Then
+            command.CommandText = "select * from cliente where canon=1 order by nombre"
+        Else
+            command.CommandText = "select * from cliente where almacenamiento=1 order by nombre"
+        End If
+        da.SelectCommand = command
+        da.Fill(dataset, "cliente")
+        Dim lista As New List(Of Cliente)
+        Dim c As Cliente
+        For i = 0 To dataset.Tables("cliente").Rows.Count - 1
+            c = New Cliente(dataset.Tables("cliente").Rows(i)("nombre"), dataset.Tables("cliente").Rows(i)("direccion"), dataset.Tables("cliente").Rows(i)("telefono"),
+                            dataset.Tables("cliente").Rows(i)("mail"), dataset.Tables("cliente").Rows(i)("mail_recibo"), dataset.Tables("cliente").Rows(i)("mensaje"),
+                            dataset.Tables("cliente").Rows(i)("km"), dataset.Tables("cliente").Rows(i)("dir_doc"), dataset.Tables("cliente").Rows(i)("ciudad"),
+                            dataset.Tables("cliente").Rows(i)("cod_alma"), dataset.Tables("cliente").Rows(i)("alma_cotizado"), dataset.Tables("cliente").Rows(i)("seguro_cotizado"),
+                            dataset.Tables("cliente").Rows(i)("importe_canon"), dataset.Tables("cliente").Rows(i)("almacenamiento"), dataset.Tables("cliente").Rows(i)("canon"))
+            c.propId = dataset.Tables("cliente").Rows(i)("id")
+            lista.Add(c)
+        Next
+        Return lista
     End Function
 
     Public Sub ingresarCliente(c As Cliente)
-        consultar("insert into cliente (nombre,direccion,telefono,mail,mail_recibo,mensaje,km,dir_doc,ciudad,cod_alma,alma_cotizado,seguro_cotizado,importe_canon,almacenamiento,canon) " &
-                  "values (@p0,@p1,@p2,@p3,@p4,@p5,@p6,@p7,@p8,@p9,@p10,@p11,@p12,@p13,@p14)", valoresCliente(c))
+        dataset.Reset()
+        command.Connection = connGlobal
+        command.Parameters.Clear()
+        command.CommandText = "insert into cliente (nombre,direccion,telefono,mail,mail_recibo,mensaje,km,dir_doc,ciudad,cod_alma,alma_cotizado,seguro_cotizado,importe_canon,almacenamiento,canon) " &
+                "values (@nombre,@direccion,@telefono,@mail,@mail_recibo,@mensaje,@km,@dir_doc,@ciudad,@cod_alma,@alma_cotizado,@seguro_cotizado,@importe_canon,@almacenamiento,@canon)"
+        command.Parameters.AddWithValue("@nombre", "" & c.propNombre)
+        command.Parameters.AddWithValue("@direccion", "" & c.propDireccion)
+        command.Parameters.AddWithValue("@telefono", "" & c.propTelefono)
+        command.Parameters.AddWithValue("@mail", "" & c.propMail)
+        command.Parameters.AddWithValue("@mail_recibo", "" & c.propMailRecibo)
+        command.Parameters.AddWithValue("@mensaje", "" & c.propMensaje)
+        command.Parameters.AddWithValue("@km", "" & c.propKm)
+        command.Parameters.AddWithValue("@dir_doc", "" & c.propDirDoc)
+        command.Parameters.AddWithValue("@ciudad", "" & c.Ciudad)
+        command.Parameters.AddWithValue("@cod_alma", "" & c.CodigoAlma)
+        command.Parameters.AddWithValue("@alma_cotizado", "" & c.AlmaCotizado)
+        command.Parameters.AddWithValue("@seguro_cotizado", "" & c.SeguroCotizado)
+        command.Parameters.AddWithValue("@importe_canon", "" & c.ImporteCanon)
+        command.Parameters.AddWithValue("@almacenamiento", c.Almacenamiento)
+        command.Parameters.AddWithValue("@canon", c.Canon)
+        da.SelectCommand = command
+        ' Fill only runs the statement: an insert, update or delete fills no table.
+        da.Fill(dataset, "cliente")
+        dataset.Reset()
     End Sub
 
     Public Sub modificarCliente(id As Integer, c As Cliente)
-        Dim valores As New List(Of Object)(valoresCliente(c))
-        valores.Add(id)
-        consultar("update cliente set nombre=@p0,direccion=@p1,telefono=@p2,mail=@p3,mail_recibo=@p4,mensaje=@p5,km=@p6,dir_doc=@p7,ciudad=@p8," &
-                  "cod_alma=@p9,alma_cotizado=@p10,seguro_cotizado=@p11,importe_canon=@p12,almacenamiento=@p13,canon=@p14 where id=@p15", valores.ToArray())
+        dataset.Reset()
+        command.Connection = connGlobal
+        command.Parameters.Clear()
+        command.CommandText = "update cliente set nombre=@nombre,direccion=@direccion,telefono=@telefono,mail=@mail,mail_recibo=@mail_recibo,mensaje=@mensaje,km=@km," &
+                "dir_doc=@dir_doc,ciudad=@ciudad,cod_alma=@cod_alma,alma_cotizado=@alma_cotizado,seguro_cotizado=@seguro_cotizado,importe_canon=@importe_canon," &
+                "almacenamiento=@almacenamiento,canon=@canon where id=@id"
+        command.Parameters.AddWithValue("@nombre", "" & c.propNombre)
+        command.Parameters.AddWithValue("@direccion", "" & c.propDireccion)
+        command.Parameters.AddWithValue("@telefono", "" & c.propTelefono)
+        command.Parameters.AddWithValue("@mail", "" & c.propMail)
+        command.Parameters.AddWithValue("@mail_recibo", "" & c.propMailRecibo)
+        command.Parameters.AddWithValue("@mensaje", "" & c.propMensaje)
+        command.Parameters.AddWithValue("@km", "" & c.propKm)
+        command.Parameters.AddWithValue("@dir_doc", "" & c.propDirDoc)
+        command.Parameters.AddWithValue("@ciudad", "" & c.Ciudad)
+        command.Parameters.AddWithValue("@cod_alma", "" & c.CodigoAlma)
+        command.Parameters.AddWithValue("@alma_cotizado", "" & c.AlmaCotizado)
+        command.Parameters.AddWithValue("@seguro_cotizado", "" & c.SeguroCotizado)
+        command.Parameters.AddWithValue("@importe_canon", "" & c.ImporteCanon)
+        command.Parameters.AddWithValue("@almacenamiento", c.Almacenamiento)
+        command.Parameters.AddWithValue("@canon", c.Canon)
+        command.Parameters.AddWithValue("@id", id)
+        da.SelectCommand = command
+        da.Fill(dataset, "cliente")
+        dataset.Reset()
     End Sub
 
     ''' <summary>
     ''' True when the delete ran, False when the server refused it.
     ''' </summary>
-    Public Function eliminarCliente(id As Integer) As Boolean
+    Public Function eliminarCliente(id As Integer)
+        dataset.Reset()
+        command.Connection = connGlobal
+        command.Parameters.Clear()
+        command.CommandText = "delete from cliente where id=@id"
+        command.Parameters.AddWithValue("@id", id)
+        da.SelectCommand = command
         Try
-            consultar("delete from cliente where id=@p0", id)
+            da.Fill(dataset, "cliente")
+            dataset.Reset()
             Return True
         Catch ex As Exception
             Return False
         End Try
-    End Function
-
-    ''' <summary>
-    ''' Text fields go as "" when Nothing, since their columns take no NULL.
-    ''' </summary>
-    Private Function valoresCliente(c As Cliente) As Object()
-        Return {"" & c.propNombre, "" & c.propDireccion, "" & c.propTelefono, "" & c.propMail, "" & c.propMailRecibo, "" & c.propMensaje, "" & c.propKm, "" & c.propDirDoc,
-                "" & c.Ciudad, "" & c.CodigoAlma, "" & c.AlmaCotizado, "" & c.SeguroCotizado, "" & c.ImporteCanon, c.Almacenamiento, c.Canon}
     End Function
 
 End Class
