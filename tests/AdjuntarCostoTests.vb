@@ -8,7 +8,7 @@ Public Class AdjuntarCostoTests
         Dim frm As New frmAdjuntarCosto
         frm.Show()
         frm.cboRemito.Text = "1"
-        frm.cboCosto.SelectedIndex = frm.cboCosto.Items.IndexOf("101 - FLETE")
+        frm.cboCosto.Text = "101 - FLETE"
         frm.txtMonto.Text = "40"
         frm.CmdAgregarClick(Nothing, EventArgs.Empty)
         Assert.Equal({"101", "FLETE", "40"}, frm.lstLista.Items(0).SubItems.Cast(Of ListViewItem.ListViewSubItem)().Skip(1).Select(Function(s) s.Text).ToArray())

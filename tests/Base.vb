@@ -84,6 +84,13 @@ Module Base
     End Function
 
     ''' <summary>
+    ''' A private event handler of the form, run as its event runs it.
+    ''' </summary>
+    Function Manejador(frm As Form, nombre As String, Optional e As EventArgs = Nothing) As Action
+        Return Sub() frm.GetType().GetMethod(nombre, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(frm, {Nothing, If(e, EventArgs.Empty)})
+    End Function
+
+    ''' <summary>
     ''' Runs accion, answering each message box it shows with respuesta, and returns their texts.
     ''' </summary>
     Function Mensajes(accion As Action, Optional respuesta As DialogResult = DialogResult.OK) As List(Of String)

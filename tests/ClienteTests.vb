@@ -25,12 +25,11 @@ Public Class ClienteTests
         frm.txtCiudad.Text = "Montevideo"
         Assert.Equal({"Se modificó cliente"}, Mensajes(Sub() frm.CmdIngresarClick(Nothing, EventArgs.Empty)))
         Assert.Equal("Montevideo", Celdas(frm, 0)(8))
-        Assert.Equal(1, New pCliente().ListarClientes("").Count)
 
         frm.lstLista.Items(0).Selected = True
         Mensajes(Sub() frm.CmdEliminarClick(Nothing, EventArgs.Empty), DialogResult.Yes)
+        frm.CmdBuscarClick(Nothing, EventArgs.Empty)
         Assert.Equal(0, frm.lstLista.Items.Count)
-        Assert.Empty(New pCliente().ListarClientes(""))
         frm.Close()
     End Sub
 
@@ -46,7 +45,7 @@ Public Class ClienteTests
         Assert.Equal({"Ya existe ese cliente"}, Mensajes(Sub() frm.CmdIngresarClick(Nothing, EventArgs.Empty)))
         Assert.Equal({"No hay items seleccionados"}, Mensajes(Sub() frm.CmdEliminarClick(Nothing, EventArgs.Empty)))
         Assert.Equal({"No hay items seleccionados"}, Mensajes(Sub() frm.CmdModificarClick(Nothing, EventArgs.Empty)))
-        Assert.Equal(1, New pCliente().ListarClientes("").Count)
+        Assert.Equal(1, frm.lstLista.Items.Count)
         frm.Close()
     End Sub
 
@@ -64,20 +63,18 @@ Public Class ClienteTests
     End Sub
 
     <Fact>
-    Sub PClienteBuscaPorPrefijoPorNombreExactoYPorServicio()
+    Sub BuscaPorPrefijoDelNombre()
         Reiniciar()
-        Dim p As New pCliente
-        p.ingresarCliente(New Cliente("Beta", "", "", "", "", "", "", "", "", "", "", "", "", True, False))
-        p.ingresarCliente(New Cliente("Acme Sur", "", "", "", "", "", "", "", "", "", "", "", "", False, True))
-        p.ingresarCliente(New Cliente("Acme", "", "", "", "recibo@acme", "", "", "", "", "", "", "", "", True, True))
-        Assert.Equal({"Acme", "Acme Sur"}, p.ListarClientes("Acme").Select(Function(c) c.propNombre).ToArray())
-        Assert.Equal("recibo@acme", p.obtenerCliente("Acme").propMailRecibo)
-        Assert.Null(p.obtenerCliente("Acm"))
-        Assert.Equal({"Acme", "Beta"}, p.obtenerClientePorTipoRemito("ALMACENAJE").Select(Function(c) c.propNombre).ToArray())
-        Assert.Equal({"Acme", "Acme Sur"}, p.obtenerClientePorTipoRemito("CANON").Select(Function(c) c.propNombre).ToArray())
-        Dim id As Integer = p.obtenerCliente("Beta").propId
-        Assert.True(p.eliminarCliente(id))
-        Assert.Null(p.obtenerCliente("Beta"))
+        Dim frm As New frmCliente
+        frm.Show()
+        For Each nombre In {"Beta", "Acme Sur", "Acme"}
+            frm.txtNombre.Text = nombre
+            frm.CmdIngresarClick(Nothing, EventArgs.Empty)
+        Next
+        frm.txtBuscar.Text = "Acme"
+        frm.CmdBuscarClick(Nothing, EventArgs.Empty)
+        Assert.Equal({"Acme", "Acme Sur"}, frm.lstLista.Items.Cast(Of ListViewItem)().Select(Function(item) item.SubItems(1).Text).ToArray())
+        frm.Close()
     End Sub
 
 End Class

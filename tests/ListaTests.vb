@@ -1,5 +1,3 @@
-Imports System.Reflection
-
 Public Class ListaTests
 
     ''' <summary>
@@ -91,7 +89,7 @@ Public Class ListaTests
     Sub NoAbreLaFilaDeTotalesNiAgrupado()
         Dim frm As frmListaRemitos = Preparar()
         frm.CmdBuscarClick(Nothing, EventArgs.Empty)
-        Dim dobleClic As Action = Sub() frm.GetType().GetMethod("lstLista_DoubleClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(frm, {Nothing, EventArgs.Empty})
+        Dim dobleClic = Manejador(frm, "lstLista_DoubleClick")
         Lista(frm).Items(2).Selected = True
         Assert.Equal({"No hay items seleccionados"}, Mensajes(dobleClic))
         Ctl(Of CheckBox)(frm, "chkOrdinal").Checked = True

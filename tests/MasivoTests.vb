@@ -29,7 +29,7 @@ Public Class MasivoTests
 
         Grilla(frm).Rows(0).Cells(5).Value = "8"
         Grilla(frm).Rows(0).Cells(6).Value = "1000"
-        Assert.Equal({"Se generaron los remitos"}, Mensajes(Sub() frm.GetType().GetMethod("cmdGenerar_Click", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(frm, {Nothing, EventArgs.Empty})))
+        Assert.Equal({"Se generaron los remitos"}, Mensajes(Manejador(frm, "cmdGenerar_Click")))
         Dim r As Remito = New pRemito().obtenerRemitoPorId("251", False)
         Assert.Equal({"ALMACENAJE", "Beta", "8", "1000"}, {r.Tipo, r.Sres, r.Cbm, r.Valor})
         Dim costos As List(Of CostoRemito) = New pCostoRemito().obtenerCostosPorRemito(r)
@@ -47,7 +47,7 @@ Public Class MasivoTests
         frm.Show()
         Assert.Equal({"Acme"}, Columna(frm, 0))
         Assert.Equal({"41"}, Columna(frm, 4))
-        Dim generar As Action = Sub() frm.GetType().GetMethod("cmdGenerar_Click", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(frm, {Nothing, EventArgs.Empty})
+        Dim generar = Manejador(frm, "cmdGenerar_Click")
         Assert.Equal({"Hay campos obligatorios sin completar"}, Mensajes(generar))
         Assert.Equal(1L, Ejecutar("select count(*) from remito"))
 
@@ -68,7 +68,7 @@ Public Class MasivoTests
         Dim frm As New frmIngresoMasivoAlmacenaje
         frm.Show()
         Grilla(frm).Rows(0).Cells(5).Value = "8"
-        Assert.Equal({"Hay campos obligatorios sin completar"}, Mensajes(Sub() frm.GetType().GetMethod("cmdGenerar_Click", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(frm, {Nothing, EventArgs.Empty})))
+        Assert.Equal({"Hay campos obligatorios sin completar"}, Mensajes(Manejador(frm, "cmdGenerar_Click")))
         Assert.Equal(0L, Ejecutar("select count(*) from remito"))
         frm.Close()
     End Sub

@@ -1,5 +1,3 @@
-Imports System.Reflection
-
 Public Class PendienteTests
 
     ''' <summary>
@@ -79,8 +77,7 @@ Public Class PendienteTests
     <Fact>
     Sub LaCeldaCostosAbreElRemitoEnAdjuntarCosto()
         Dim frm As frmPendienteFacturacion = Preparar()
-        Dim clic = frm.GetType().GetMethod("lstLista_CellContentClick", BindingFlags.Instance Or BindingFlags.NonPublic)
-        clic.Invoke(frm, {Lista(frm), New DataGridViewCellEventArgs(0, 2)})
+        Manejador(frm, "lstLista_CellContentClick", New DataGridViewCellEventArgs(0, 2))()
         Dim adjuntar As frmAdjuntarCosto = My.MyProject.Forms.frmAdjuntarCosto
         Assert.Equal("2", adjuntar.cboRemito.Text)
         Assert.Equal(2, adjuntar.lstLista.Items.Count)
@@ -96,16 +93,17 @@ Public Class PendienteTests
         Assert.Contains("Planilla de facturación", texto)
         Assert.Equal(4, texto.Split({vbLf}, StringSplitOptions.None).Count(Function(l) l.Contains("REF-")))
 
-        Dim csv() As String = File.ReadAllLines(ArchivoNuevo(Sub() frm.CmdExportarClick(Nothing, EventArgs.Empty), "*reporteFacturacion.csv"))
+        Dim exportar = Function() File.ReadAllLines(ArchivoNuevo(Sub() frm.CmdExportarClick(Nothing, EventArgs.Empty), "*reporteFacturacion.csv"))
+        Dim csv() As String = exportar()
         Assert.StartsWith("FACTURADO;NUMERO;TIPO;", csv(0))
         Assert.Equal(5, csv.Length)
         Assert.StartsWith("NO;2;INGRESO;", csv(3))
         Assert.Contains(";30;REF-Acme;", csv(3))
-        ' After the tipo filter and after ACTUALIZAR, the grid no longer holds the listed notes.
+        ' The grid no longer holds the listed notes.
         Ctl(Of Control)(frm, "cboTipo").Text = "EGRESO"
-        Assert.Contains(";30;REF-Acme;", File.ReadAllLines(ArchivoNuevo(Sub() frm.CmdExportarClick(Nothing, EventArgs.Empty), "*reporteFacturacion.csv"))(3))
+        Assert.Contains(";30;REF-Acme;", exportar()(3))
         Mensajes(Sub() frm.Button2Click(Nothing, EventArgs.Empty))
-        Assert.Contains(";30;REF-Acme;", File.ReadAllLines(ArchivoNuevo(Sub() frm.CmdExportarClick(Nothing, EventArgs.Empty), "*reporteFacturacion.csv"))(3))
+        Assert.Contains(";30;REF-Acme;", exportar()(3))
         frm.Close()
     End Sub
 

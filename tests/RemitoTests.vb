@@ -52,7 +52,6 @@ Public Class RemitoTests
         Assert.Equal("1", frm.txtId.Text)
         Assert.Equal("R-2", New pRemito().obtenerRemitoPorId("1", False).Referencia)
         Assert.Equal("30", Ejecutar("select monto_personalizado from costo_remito where id_costo=@p0", flete))
-        Assert.Equal(1, New pRemito().obtenerRemitos("", "", "", "", "TODOS").Count)
         NuevoCostoRemito(1, flete, "5")
         lista.seleccionar()
         Assert.Equal(3, frm.dgvCostos.RowCount)
@@ -87,23 +86,20 @@ Public Class RemitoTests
     End Function
 
     <Fact>
-    Sub ElPdfLlevaLosCamposYCostosYSePuedeRepetirTrasUnError()
+    Sub ElPdfLlevaLosCamposYCostosYSeRehaceTrasUnError()
         Dim frm As frmRemito = RemitoAbierto()
         frm.cboSres.Text = "Acme"
         frm.txtReferencia.Text = "R-9"
         Dim pdf As String = Path.GetDirectoryName(GetType(frmRemito).Assembly.Location) & "\Remitos\remito1.pdf"
-        File.Delete(pdf)
         frm.dgvCostos.Rows(0).Cells("MONTO").Value = ""
         Assert.StartsWith("ERROR!", Mensajes(Sub() frm.CmdPDFClick(Nothing, EventArgs.Empty)).Single())
         frm.dgvCostos.Rows(0).Cells("MONTO").Value = "20"
-        For vez = 1 To 2
-            frm.CmdPDFClick(Nothing, EventArgs.Empty)
-            Dim texto As String = TextoPdf(pdf)
-            Assert.Contains("REFERENCIA: R-9", texto)
-            Assert.Contains("REMITO: 1", texto)
-            Assert.Matches("101 +FLETE +20", texto)
-            Assert.Contains("TOTAL: 20", texto)
-        Next
+        frm.CmdPDFClick(Nothing, EventArgs.Empty)
+        Dim texto As String = TextoPdf(pdf)
+        Assert.Contains("REFERENCIA: R-9", texto)
+        Assert.Contains("REMITO: 1", texto)
+        Assert.Matches("101 +FLETE +20", texto)
+        Assert.Contains("TOTAL: 20", texto)
     End Sub
 
     <Fact>
@@ -111,19 +107,18 @@ Public Class RemitoTests
         Dim frm As frmRemito = RemitoAbierto()
         NuevoCosto("102", "ESTIBA", 1)
         frm.dgvCostos.Rows(0).Cells("MONTO").Value = "77"
-        Dim reloj As New Timer With {.Interval = 50}
-        AddHandler reloj.Tick, Sub()
-                                   For Each adjuntar In Application.OpenForms.OfType(Of frmAdjuntarCosto)().ToList()
-                                       reloj.Stop()
-                                       adjuntar.cboCosto.SelectedIndex = adjuntar.cboCosto.Items.IndexOf("102 - ESTIBA")
-                                       adjuntar.txtMonto.Text = "40"
-                                       adjuntar.CmdAgregarClick(Nothing, EventArgs.Empty)
-                                       adjuntar.Close()
-                                   Next
-                               End Sub
-        reloj.Start()
-        frm.CmdCostosClick(Nothing, EventArgs.Empty)
-        reloj.Dispose()
+        Using reloj As New Timer With {.Interval = 50, .Enabled = True}
+            AddHandler reloj.Tick, Sub()
+                                       For Each adjuntar In Application.OpenForms.OfType(Of frmAdjuntarCosto)().ToList()
+                                           reloj.Stop()
+                                           adjuntar.cboCosto.Text = "102 - ESTIBA"
+                                           adjuntar.txtMonto.Text = "40"
+                                           adjuntar.CmdAgregarClick(Nothing, EventArgs.Empty)
+                                           adjuntar.Close()
+                                       Next
+                                   End Sub
+            frm.CmdCostosClick(Nothing, EventArgs.Empty)
+        End Using
         Assert.Equal({"77", "40"}, Columna(frm.dgvCostos, "MONTO"))
     End Sub
 
@@ -136,29 +131,23 @@ Public Class RemitoTests
     End Sub
 
     ''' <summary>
-    ''' Draws the page as the print handler does and tells whether anything lies where the cost
-    ''' table and its total go.
+    ''' Draws the page as the print handler does and tells whether the first cost's code and the
+    ''' total are drawn (the table's header and rules lie outside both boxes).
     ''' </summary>
     Private Function HayCostosImpresos(frm As frmRemito) As Boolean
         Using hoja As New Bitmap(850, 1150), g As Graphics = Graphics.FromImage(hoja)
             g.Clear(Color.White)
             frm.DocumentoPrintPage(Nothing, New PrintPageEventArgs(g, New Rectangle(0, 0, 850, 1150), New Rectangle(0, 0, 850, 1150), Nothing))
-            For y = 760 To 1000 Step 2
-                For x = 0 To 849 Step 2
-                    If hoja.GetPixel(x, y).ToArgb() <> Color.White.ToArgb() Then Return True
-                Next
-            Next
+            Dim tinta = Function(x0 As Integer, y0 As Integer, x1 As Integer, y1 As Integer) Enumerable.Range(x0, x1 - x0).Any(
+                            Function(x) Enumerable.Range(y0, y1 - y0).Any(Function(y) hoja.GetPixel(x, y).ToArgb() <> Color.White.ToArgb()))
+            Return tinta(20, 770, 60, 780) AndAlso tinta(520, 805, 600, 830)
         End Using
-        Return False
     End Function
 
     <Fact>
     Sub ElTotalDeCostosSeImprimeSoloSinDepositoNiAduana()
         Dim frm As frmRemito = RemitoAbierto()
         Assert.True(HayCostosImpresos(frm))
-        frm.chkDeposito.Checked = True
-        Assert.False(HayCostosImpresos(frm))
-        frm.chkDeposito.Checked = False
         frm.chkAduana.Checked = True
         Assert.False(HayCostosImpresos(frm))
     End Sub

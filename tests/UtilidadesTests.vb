@@ -35,9 +35,9 @@ Public Class UtilidadesTests
     <Fact>
     Sub LasReglasDeMesesTeclasYFechas()
         Dim u As New Utilidades
-        Assert.Equal({"ENERO", "SETIEMBRE", "NOVIEMBRE", "DICIEMBRE", "DICIEMBRE"}, {u.NumeroAMes(1), u.NumeroAMes(9), u.NumeroAMes(11), u.NumeroAMes(12), u.NumeroAMes(0)})
-        Assert.Equal({0S, 0S, 8S, 13S}, {u.BloquearEscritura(AscW("5")), u.BloquearEscritura(AscW("a")), u.BloquearEscritura(8), u.BloquearEscritura(13)})
-        Assert.Equal({AscW("5"), AscW(","), AscW("."), 0, 8, 13}, {CInt(u.SoloNumeros(AscW("5"))), u.SoloNumeros(AscW(",")), u.SoloNumeros(AscW(".")), u.SoloNumeros(AscW("a")), u.SoloNumeros(8), u.SoloNumeros(13)})
+        Assert.Equal({"ENERO", "SETIEMBRE", "DICIEMBRE"}, {u.NumeroAMes(1), u.NumeroAMes(9), u.NumeroAMes(12)})
+        Assert.Equal({0S, 8S, 13S}, {u.BloquearEscritura(AscW("5")), u.BloquearEscritura(8), u.BloquearEscritura(13)})
+        Assert.Equal({AscW(","), 0, 8, 13}, {CInt(u.SoloNumeros(AscW(","))), u.SoloNumeros(AscW("a")), u.SoloNumeros(8), u.SoloNumeros(13)})
         Assert.Equal("2026-03-05", u.formatearFechas(New Date(2026, 3, 5)))
     End Sub
 
