@@ -3,8 +3,8 @@ Imports System.Drawing.Printing
 Public Class frmRemito
 
     ''' <summary>
-    ''' The costs in dgvCostos, row by row: the note's own costs when it is opened, the client's
-    ''' usual costs when it is new.
+    ''' The costs in dgvCostos, each row holding its own in its Tag: the note's own costs when it is
+    ''' opened, the client's usual costs when it is new.
     ''' </summary>
     Dim listaCostos As New List(Of CostoRemito)
     Dim pr As New pRemito
