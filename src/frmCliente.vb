@@ -2,7 +2,7 @@ Public Class frmCliente
 
     ''' <summary>
     ''' Holds the id of the client being edited. Empty means the next save inserts a new client;
-    ''' seleccionar sets it, and a successful modify clears it.
+    ''' seleccionar sets it, and a successful modify or delete clears it.
     ''' </summary>
     Dim id As String
     Dim p As New pCliente
@@ -81,6 +81,7 @@ Public Class frmCliente
             Else
                 item.SubItems.Add("NO")
             End If
+            item.SubItems.Add(listac(i).propMailRecibo)
         Next
         ' Shades every other row, starting with the first: rows 0, 2, 4 and so on.
         For j As Integer = 0 To lstLista.Items.Count - 1 Step 2
@@ -105,6 +106,8 @@ Public Class frmCliente
         lstLista.Columns.Add("Importe Canon", 100, HorizontalAlignment.Center)
         lstLista.Columns.Add("Almacenamiento", 100, HorizontalAlignment.Center)
         lstLista.Columns.Add("Canon", 100, HorizontalAlignment.Center)
+        ' Hidden like Id: it only carries the receipt mail, which has no visible box, to seleccionar.
+        lstLista.Columns.Add("Mail recibo", 0, HorizontalAlignment.Center)
         lstLista.GridLines = True
         lstLista.MultiSelect = False
         lstLista.FullRowSelect = True
@@ -145,6 +148,7 @@ Public Class frmCliente
                     ' Removes the row without reloading the list, so the remaining rows keep their
                     ' existing shading.
                     lstLista.SelectedItems(0).Remove()
+                    id = ""
                     MessageBox.Show("Registro eliminado", "", MessageBoxButtons.OK, MessageBoxIcon.Information)
                     vaciarCampos()
                 Else
@@ -189,6 +193,7 @@ Public Class frmCliente
                 Else
                     chkCanon.Checked = False
                 End If
+                txtMailRecibo.Text = lstLista.Items(lstLista.SelectedIndices(0)).SubItems(15).Text
 
             End If
         Else

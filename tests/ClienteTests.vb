@@ -15,21 +15,28 @@ Public Class ClienteTests
         frm.txtCanon.Text = "300"
         frm.CmdIngresarClick(Nothing, EventArgs.Empty)
         Assert.Equal(1, frm.lstLista.Items.Count)
-        Assert.Equal(15, frm.lstLista.Items(0).SubItems.Count)
+        Assert.Equal(16, frm.lstLista.Items(0).SubItems.Count)
         Assert.Equal({"Acme", "Colonia", "300", "NO", "SI"}, Celdas(frm, 0).Where(Function(t, i) {1, 8, 12, 13, 14}.Contains(i)).ToArray())
         Assert.Contains("Acme", My.MyProject.Forms.frmRemito.cboSres.Items.Cast(Of String)())
 
+        ' The receipt mail has no visible box, and an edit keeps it.
+        Ejecutar("update cliente set mail_recibo='recibos@acme.uy'")
+        frm.CmdBuscarClick(Nothing, EventArgs.Empty)
         frm.lstLista.Items(0).Selected = True
         frm.CmdModificarClick(Nothing, EventArgs.Empty)
         Assert.Equal("Colonia", frm.txtCiudad.Text)
         frm.txtCiudad.Text = "Montevideo"
         Assert.Equal({"Se modificó cliente"}, Mensajes(Sub() frm.CmdIngresarClick(Nothing, EventArgs.Empty)))
         Assert.Equal("Montevideo", Celdas(frm, 0)(8))
+        Assert.Equal("recibos@acme.uy", Ejecutar("select mail_recibo from cliente"))
 
+        ' Opened for editing and then deleted: the next save adds a new client.
         frm.lstLista.Items(0).Selected = True
+        frm.CmdModificarClick(Nothing, EventArgs.Empty)
         Mensajes(Sub() frm.CmdEliminarClick(Nothing, EventArgs.Empty), DialogResult.Yes)
-        frm.CmdBuscarClick(Nothing, EventArgs.Empty)
-        Assert.Equal(0, frm.lstLista.Items.Count)
+        frm.txtNombre.Text = "Beta"
+        Assert.Empty(Mensajes(Sub() frm.CmdIngresarClick(Nothing, EventArgs.Empty)))
+        Assert.Equal({"Beta"}, frm.lstLista.Items.Cast(Of ListViewItem)().Select(Function(item) item.SubItems(1).Text))
         frm.Close()
     End Sub
 
