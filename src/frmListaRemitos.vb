@@ -302,9 +302,9 @@ Public Class frmListaRemitos
     '''<param name="e">defino la variables de la funcion como KeuDownEventArgs para saber que apreto en la tecla</param>
     Private Sub lstLista_KeyDown(sender As Object, e As KeyEventArgs) Handles lstLista.KeyDown
         If e.KeyCode = Keys.Enter Then
-            ' Enter does nothing when grouping is on or nothing is selected. No message is shown,
-            ' unlike a double-click.
-            If chkOrdinal.Checked = False AndAlso lstLista.SelectedItems.Count > 0 Then
+            ' Enter does nothing when grouping is on, nothing is selected or the total row is
+            ' selected. No message is shown, unlike a double-click.
+            If chkOrdinal.Checked = False AndAlso lstLista.SelectedItems.Count > 0 AndAlso lstLista.Items(lstLista.SelectedIndices(0)).SubItems(0).Text <> "" Then
                 seleccionar()
             End If
         End If

@@ -269,7 +269,7 @@ Public Class pRemito
             ElseIf cliente = "" And numero <> "" And fechaDesde = "" Then
                 command.CommandText = "SELECT * FROM remito where numero = @numero and tipo=@tipo"
             ElseIf cliente = "" And numero = "" And fechaDesde = "" Then
-                command.CommandText = "SELECT * FROM remito"
+                command.CommandText = "SELECT * FROM remito where tipo=@tipo"
             ElseIf cliente = "" And numero = "" And fechaDesde <> "" Then
                 command.CommandText = "SELECT * FROM remito where fecha between @fechaDesde and @fechaHasta and tipo=@tipo"
             ElseIf cliente <> "" And numero <> "" And fechaDesde <> "" Then

@@ -47,6 +47,8 @@ Public Class ListaTests
         Ctl(Of TextBox)(frm, "txtCliente").Text = "Be"
         frm.CmdBuscarClick(Nothing, EventArgs.Empty)
         Assert.Equal({"2"}, Numeros(frm))
+        Dim egresos As List(Of Remito) = New pRemito().obtenerRemitos("", "", "", "", "EGRESO")
+        Assert.Equal({2}, egresos.Select(Function(r) r.Id))
         frm.Close()
     End Sub
 
@@ -92,6 +94,7 @@ Public Class ListaTests
         Dim dobleClic = Manejador(frm, "lstLista_DoubleClick")
         Lista(frm).Items(2).Selected = True
         Assert.Equal({"No hay items seleccionados"}, Mensajes(dobleClic))
+        Manejador(frm, "lstLista_KeyDown", New KeyEventArgs(Keys.Enter))()
         Ctl(Of CheckBox)(frm, "chkOrdinal").Checked = True
         Lista(frm).Items(0).Selected = True
         Assert.Equal({"Para ingresar al remito desclickée 'Agrupar por ordinal' "}, Mensajes(dobleClic))
