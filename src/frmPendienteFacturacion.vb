@@ -72,6 +72,7 @@ Public Class frmPendienteFacturacion
                     ' The row index is counted by hand to follow the For Each order of the grid
                     ' rows.
                     remitoFila.Id = lstLista.Item("NUMERO", contador).Value
+                    remitoFila.Tipo = lstLista.Item("TIPO", contador).Value
                     remitoFila.Factura = lstLista.Item("FACTURA", contador).Value
 
                     ' Only checked rows get their billing state changed, but the invoice number
@@ -289,9 +290,10 @@ Public Class frmPendienteFacturacion
         Dim pCosto = New pCostoRemito
 
         ' The icon file is read from the application folder once per row; if it is missing, this
-        ' throws.
+        ' throws. The row keeps only its 35 x 35 copy, so the file is let go at once.
         Dim img2 As Image = Image.FromFile(IO.Path.Combine(My.Application.Info.DirectoryPath, "adjuntarCosto2.ico"))
         Dim bm As New Bitmap(img2, New Size(35, 35))
+        img2.Dispose()
 
 
         ' Values must follow the designer's column order: COSTOS, check, NUMERO and so on.
@@ -316,10 +318,10 @@ Public Class frmPendienteFacturacion
             Select Case r.Tipo
 
                 ' Only exact matches are shown, so the empty entry lists remitos whose Tipo is
-                ' empty.
+                ' empty. Notes that a search found billed stay hidden, as buscar left them.
                 Case cboTipo.Text
 
-                    cargarDatosLista(r)
+                    If r.EstadoFacturacion <> "FACTURADO" Then cargarDatosLista(r)
 
                 Case Else
             End Select

@@ -465,15 +465,16 @@ Public Class pRemito
 
 		' The LEFT JOIN keeps notes that have no cost rows; their sum comes back NULL. Cost rows
 		' attach to a note by numero alone. For example, cost rows of 100 and 250.5 give
-		' total_costos 350.5. Columns outside the GROUP BY are accepted only if the server's SQL
-		' mode allows it, or if numero is a key of remito.
+		' total_costos 350.5. Notes of different tipos with the same numero stay apart. Columns
+		' outside the GROUP BY are accepted only if the server's SQL mode allows it, or if numero
+		' and tipo are a key of remito.
 		command.CommandText = "SELECT r.kilos,r.mes,r.id,r.numero,r.folio,r.sres,r.domicilio,r.destino,r.bultos,r.unidades,r.descripcion,r.dua,r.valor,r.cont,r.referencia,
 				r.psto,r.hora_entrada,r.hora_salida,r.personal_carga,r.personal_piso,r.trasbordo,r.uso_elevador,r.tiempo_carga, r.horas_trabajadas,
 				r.personal,r.tareas_realizadas,r.materiales,r.detalle,r.transporte,r.matricula,r.remolque,r.nombre,r.habilitacion,r.hora_habilitacion,
 				r.factura,r.empresa,r.fecha,r.estado,r.estado_facturacion,r.sector,r.pap_ing,r.pap_frac_ing,r.pap_x_erro,r.proveedor,r.stock,r.cbm,r.tonelada,
 				r.tipo, sum(cr.monto_personalizado) as total_costos
 				FROM remito r
-				LEFT JOIN costo_remito cr on r.numero=cr.id_remito where estado_facturacion <> 'FACTURADO' group by r.numero ORDER BY r.numero DESC"
+				LEFT JOIN costo_remito cr on r.numero=cr.id_remito where estado_facturacion <> 'FACTURADO' group by r.numero, r.tipo ORDER BY r.numero DESC"
 
 
 		da.SelectCommand = command
@@ -593,7 +594,7 @@ Public Class pRemito
         Dim filtro As String = ""
 
         If filtrarEstado Then
-            filtro = " and estado_facturacion <> 'FACTURACION' "
+            filtro = " and estado_facturacion <> 'FACTURADO' "
         End If
 
         dataset.Reset()
@@ -605,7 +606,7 @@ Public Class pRemito
 				r.personal,r.tareas_realizadas,r.materiales,r.detalle,r.transporte,r.matricula,r.remolque,r.nombre,r.habilitacion,r.hora_habilitacion,
 				r.factura,r.empresa,r.fecha,r.estado,r.estado_facturacion,r.sector,r.pap_ing,r.pap_frac_ing,r.pap_x_erro,r.proveedor,r.stock,r.cbm,r.tonelada,
 				r.tipo, sum(cr.monto_personalizado) as total_costos
-				FROM remito r LEFT JOIN costo_remito cr on r.numero=cr.id_remito where r.numero=@numero" + filtro + " group by r.numero ORDER BY r.numero DESC"
+				FROM remito r LEFT JOIN costo_remito cr on r.numero=cr.id_remito where r.numero=@numero" + filtro + " group by r.numero, r.tipo ORDER BY r.numero DESC"
 
         command.Parameters.Clear()
         agregarParametro("@numero", numero)
@@ -736,7 +737,7 @@ Public Class pRemito
 				r.factura, r.empresa, r.fecha, r.estado, r.estado_facturacion, r.sector, r.pap_ing, r.pap_frac_ing, r.pap_x_erro, r.proveedor, r.stock, r.cbm, r.tonelada,
 				r.tipo, sum(cr.monto_personalizado) as total_costos
 				From remito r LEFT JOIN costo_remito cr on r.numero = cr.id_remito where " + nombreColumna(tipo) + " " + identificador + " @valor 
-				and estado_facturacion <> 'FACTURADO' group by r.numero ORDER BY r.numero DESC"
+				and estado_facturacion <> 'FACTURADO' group by r.numero, r.tipo ORDER BY r.numero DESC"
 
         command.Parameters.Clear()
         agregarParametro("@valor", valor)
@@ -821,8 +822,8 @@ Public Class pRemito
     End Function
 
     ''' <summary>
-    ''' Sets estado on the note(s) whose numero equals remito.Id. Id must therefore hold the note's
-    ''' number, as the read methods set it. The WHERE has no tipo condition.
+    ''' Sets estado on the note whose numero equals remito.Id and whose tipo is remito.Tipo. Id must
+    ''' therefore hold the note's number, as the read methods set it.
     ''' </summary>
     Public Sub actualizarEstado(remito As Remito)
 
@@ -830,11 +831,12 @@ Public Class pRemito
 
         command.Connection = connGlobal
 
-        command.CommandText = "update remito set estado=@estado where numero =@numero"
+        command.CommandText = "update remito set estado=@estado where numero =@numero and tipo=@tipo"
 
         command.Parameters.Clear()
         agregarParametro("@estado", remito.Estado)
         agregarParametro("@numero", remito.Id)
+        agregarParametro("@tipo", remito.Tipo)
 
         da.SelectCommand = command
 
@@ -856,11 +858,12 @@ Public Class pRemito
 
         command.Connection = connGlobal
 
-        ' The number is taken from Id and matched with no tipo condition, as in actualizarEstado.
-        command.CommandText = "update remito set estado_facturacion='FACTURADO' where numero =@numero"
+        ' The number is taken from Id and matched with the tipo, as in actualizarEstado.
+        command.CommandText = "update remito set estado_facturacion='FACTURADO' where numero =@numero and tipo=@tipo"
 
         command.Parameters.Clear()
         agregarParametro("@numero", remito.Id)
+        agregarParametro("@tipo", remito.Tipo)
 
         da.SelectCommand = command
 
@@ -873,8 +876,8 @@ Public Class pRemito
     End Sub
 
     ''' <summary>
-    ''' Changes only the factura column of the note(s) whose numero equals remito.Id. Every other
-    ''' column is left unchanged.
+    ''' Changes only the factura column of the note whose numero equals remito.Id and whose tipo is
+    ''' remito.Tipo. Every other column is left unchanged.
     ''' </summary>
     Public Sub modificarFacturaRemito(remito As Remito)
 
@@ -882,11 +885,12 @@ Public Class pRemito
 
         command.Connection = connGlobal
 
-        command.CommandText = "update remito set factura=@factura where numero =@numero"
+        command.CommandText = "update remito set factura=@factura where numero =@numero and tipo=@tipo"
 
         command.Parameters.Clear()
         agregarParametro("@factura", remito.Factura)
         agregarParametro("@numero", remito.Id)
+        agregarParametro("@tipo", remito.Tipo)
 
         da.SelectCommand = command
 

@@ -41,6 +41,12 @@ Public Class PendienteTests
         frm.Button3Click(Nothing, EventArgs.Empty)
         Assert.Equal({"4", "3", "1"}, Columna(frm, "NUMERO"))
         Assert.Equal("F-9", New pRemito().obtenerRemitoPorId("1", False).Factura)
+        ' A billed note that a search finds stays hidden when a tipo is chosen.
+        Ctl(Of Control)(frm, "cboBuscar").Text = "NUMERO"
+        Ctl(Of Control)(frm, "txtBuscar").Text = "2"
+        Mensajes(Sub() frm.CmdBuscarClick(Nothing, EventArgs.Empty))
+        Ctl(Of Control)(frm, "cboTipo").Text = "INGRESO"
+        Assert.Empty(Columna(frm, "NUMERO"))
         frm.Close()
     End Sub
 
@@ -71,6 +77,25 @@ Public Class PendienteTests
         Lista(frm).Rows(0).Cells("check").Value = True
         frm.Button1Click(Nothing, EventArgs.Empty)
         Assert.Equal({"False", "True", "True", "True"}, Columna(frm, "check"))
+        frm.Close()
+    End Sub
+
+    <Fact>
+    Sub LosRemitosDeDistintoTipoConElMismoNumeroSeListanYFacturanAparte()
+        Reiniciar()
+        NuevoCostoRemito(NuevoRemito("INGRESO", "Acme"), NuevoCosto("101", "FLETE", 1), "10")
+        NuevoRemito("EGRESO", "Acme", "1")
+        Dim frm As New frmPendienteFacturacion
+        frm.Show()
+        Assert.Equal({"EGRESO", "INGRESO"}, Columna(frm, "TIPO").OrderBy(Function(t) t))
+        Assert.Equal({"10", "10"}, Columna(frm, "TOTAL_GASTOS"))
+        Dim ingreso As DataGridViewRow = Lista(frm).Rows(Array.IndexOf(Columna(frm, "TIPO"), "INGRESO"))
+        ingreso.Cells("check").Value = True
+        ingreso.Cells("FACTURA").Value = "F-1"
+        Mensajes(Sub() frm.Button2Click(Nothing, EventArgs.Empty))
+        frm.Button3Click(Nothing, EventArgs.Empty)
+        Assert.Equal({"EGRESO"}, Columna(frm, "TIPO"))
+        Assert.Equal({""}, Columna(frm, "FACTURA"))
         frm.Close()
     End Sub
 

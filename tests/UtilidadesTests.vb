@@ -46,9 +46,10 @@ Public Class UtilidadesTests
         Reiniciar()
         NuevoRemito("INGRESO", "Acme")
         NuevoRemito("INGRESO", "Beta")
-        Call New pRemito().actualizarEstado(New Remito With {.Id = 1, .Estado = "ENVIADO_OF"})
+        NuevoRemito("EGRESO", "Gama", "1")
+        Call New pRemito().actualizarEstado(New Remito With {.Id = 1, .Tipo = "INGRESO", .Estado = "ENVIADO_OF"})
         Dim pendientes As List(Of Remito) = New pRemito().obtenerRemitosSinEnviar()
-        Assert.Equal({"Beta"}, pendientes.Select(Function(r) r.Sres).ToArray())
+        Assert.Equal({"Beta", "Gama"}, pendientes.Select(Function(r) r.Sres).ToArray())
     End Sub
 
     <Fact>
