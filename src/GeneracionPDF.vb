@@ -163,6 +163,8 @@ Public Class GeneracionPDF
                     MessageBox.Show("El documento pdf está abierto, cierrelo e intentelo nuevamente", "", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End Try
             End If
+            ' The caller learns that no PDF was written, and does not open its path.
+            Throw
         Finally
             ' iTextSharp.LGPLv2.Core leaves the stream open after Close, or after a Close that
             ' throws, which would keep the next PDF of this note from opening the same file.
@@ -172,8 +174,7 @@ Public Class GeneracionPDF
             document = Nothing
         End Try
 
-        ' The path is returned even when writing failed. In that case the file may have been
-        ' deleted.
+        ' The path is returned only when the PDF was written.
         Return ruta
     End Function
 

@@ -127,6 +127,8 @@ Public Class Utilidades
                     MessageBox.Show("El documento pdf está abierto, cierrelo e intentelo nuevamente", "", MessageBoxButtons.OK, MessageBoxIcon.Stop)
                 End Try
             End If
+            ' The caller learns that no chart PDF was written.
+            Throw
         Finally
             cb = Nothing
             writer = Nothing
@@ -156,6 +158,7 @@ Public Class Utilidades
         ' earlier file.
         Dim numeroAleatorio As String = r.Next()
         Dim ruta As String = "C:\PlanificacionFletes\" & numeroAleatorio & "-semana-del-" & fechaDesde & ".pdf"
+        Dim salida As FileStream = Nothing
         Dim ALTO_PDF = 20
 
 
@@ -177,7 +180,8 @@ Public Class Utilidades
 
         Try
 
-            escribir = PdfWriter.GetInstance(documento, New FileStream(ruta, FileMode.Create, FileAccess.Write, FileShare.None))
+            salida = New FileStream(ruta, FileMode.Create, FileAccess.Write, FileShare.None)
+            escribir = PdfWriter.GetInstance(documento, salida)
             documento.Open()
             cb = escribir.DirectContent
             documento.NewPage()
@@ -250,10 +254,10 @@ Public Class Utilidades
                     listaPresupuestoFlete.Item(i).propCantBultos = listaPresupuestoFlete.Item(i).propCantBultos.Substring(0, 8) + "..."
                 End If
 
-                ' The limit uses the A4 height of 842 points minus ALTO_PDF (20), so a new page
-                ' starts once posicionFila passes 822. On the A2 page a row is drawn at A2.Height
+                ' The limit uses the A2 height of 1684 points minus ALTO_PDF (20), so a new page
+                ' starts once posicionFila passes 1664. On the A2 page a row is drawn at A2.Height
                 ' minus posicionFila, which is 1684 minus posicionFila.
-                If PageSize.A4.Height - ALTO_PDF - posicionFila < 0 Then
+                If PageSize.A2.Height - ALTO_PDF - posicionFila < 0 Then
 
 
                     posicionFila = 100
@@ -329,6 +333,12 @@ Public Class Utilidades
                     MessageBox.Show("El documento pdf está abierto, cierrelo e intentelo nuevamente", "", MessageBoxButtons.OK, MessageBoxIcon.Stop)
                 End Try
             End If
+            ' The caller learns that no sheet was written, and the file is not opened.
+            Throw
+        Finally
+            ' iTextSharp.LGPLv2.Core leaves the stream open after Close, which would keep the
+            ' viewer from opening the sheet.
+            If salida IsNot Nothing Then salida.Close()
         End Try
 
         cb = Nothing
@@ -362,6 +372,7 @@ Public Class Utilidades
         Dim numeroAleatorio As String = r.Next()
         ' The random prefix keeps repeated billing sheets from landing on the same file name.
         Dim ruta As String = "C:\PlanillasFacturacionRemito\" & numeroAleatorio & "PlanillaFacturacion.pdf"
+        Dim salida As FileStream = Nothing
         Dim ALTO_PDF = 20
 
 
@@ -379,7 +390,8 @@ Public Class Utilidades
 
         Try
 
-            escribir = PdfWriter.GetInstance(documento, New FileStream(ruta, FileMode.Create, FileAccess.Write, FileShare.None))
+            salida = New FileStream(ruta, FileMode.Create, FileAccess.Write, FileShare.None)
+            escribir = PdfWriter.GetInstance(documento, salida)
             documento.Open()
             cb = escribir.DirectContent
             documento.NewPage()
@@ -446,9 +458,9 @@ Public Class Utilidades
                 End If
 
 
-                ' The limit is 842 - 20 = 822 points of posicionFila, taken from the A4 height.
-                ' Rows are placed against the A2 height.
-                If PageSize.A4.Height - ALTO_PDF - posicionFila < 0 Then
+                ' The limit is 1684 - 20 = 1664 points of posicionFila, taken from the A2 height
+                ' that the rows are placed against.
+                If PageSize.A2.Height - ALTO_PDF - posicionFila < 0 Then
 
 
                     posicionFila = 100
@@ -530,6 +542,12 @@ Public Class Utilidades
                     MessageBox.Show("El documento pdf está abierto, cierrelo e intentelo nuevamente", "", MessageBoxButtons.OK, MessageBoxIcon.Stop)
                 End Try
             End If
+            ' The caller learns that no sheet was written, and the file is not opened.
+            Throw
+        Finally
+            ' iTextSharp.LGPLv2.Core leaves the stream open after Close, which would keep the
+            ' viewer from opening the sheet.
+            If salida IsNot Nothing Then salida.Close()
         End Try
 
         cb = Nothing
@@ -572,9 +590,11 @@ Public Class Utilidades
         Dim r As New Random
         Dim numeroAleatorio As String = r.Next()
         Dim ruta As String = "C:\Remitos\" & numeroAleatorio & "Remito.pdf"
+        Dim salida As FileStream = Nothing
 
         Try
-            writer = PdfWriter.GetInstance(document, New FileStream(ruta, FileMode.Create, FileAccess.Write, FileShare.None))
+            salida = New FileStream(ruta, FileMode.Create, FileAccess.Write, FileShare.None)
+            writer = PdfWriter.GetInstance(document, salida)
             document.Open()
             cb = writer.DirectContent
             document.NewPage()
@@ -645,18 +665,22 @@ Public Class Utilidades
                     MessageBox.Show("El documento pdf está abierto, cierrelo e intentelo nuevamente", "", MessageBoxButtons.OK, MessageBoxIcon.Stop)
                 End Try
             End If
+            ' The caller learns that no note was written, and the file is not opened.
+            Throw
         Finally
+            ' iTextSharp.LGPLv2.Core leaves the stream open after Close, which would keep the
+            ' viewer from opening the note.
+            If salida IsNot Nothing Then salida.Close()
 
             cb = Nothing
             writer = Nothing
             document = Nothing
-            ' Runs in Finally, so the file path is handed to the shell whether or not the Try
-            ' finished.
-            Dim p = New ProcessStartInfo()
-            p.UseShellExecute = True
-            p.FileName = ruta
-            abrirArchivo(p)
         End Try
+        ' Reached only when the note was written, since a failure is thrown on above.
+        Dim p = New ProcessStartInfo()
+        p.UseShellExecute = True
+        p.FileName = ruta
+        abrirArchivo(p)
 
     End Sub
 

@@ -122,7 +122,12 @@ Public Class frmPendienteFacturacion
 
 
         Next
-        util.crearPDFFacturacion(listaItemsPDF)
+        ' A sheet that could not be written is reported, and nothing is opened.
+        Try
+            util.crearPDFFacturacion(listaItemsPDF)
+        Catch ex As Exception
+            MessageBox.Show("ERROR! " & ex.Message, "", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End Try
     End Sub
 
 

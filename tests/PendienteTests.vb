@@ -114,6 +114,7 @@ Public Class PendienteTests
     Sub ExportaLaPlanillaPdfYElCsvConElTotalDeCadaRemito()
         Dim frm As frmPendienteFacturacion = Preparar()
         Dim pdf As String = ArchivoNuevo(Sub() frm.CmdPDFClick(Nothing, EventArgs.Empty), "*PlanillaFacturacion.pdf")
+        File.Open(pdf, FileMode.Open, FileAccess.Read, FileShare.None).Close()
         Dim texto As String = TextoPdf(pdf)
         Assert.Contains("Planilla de facturación", texto)
         Assert.Equal(4, texto.Split({vbLf}, StringSplitOptions.None).Count(Function(l) l.Contains("REF-")))

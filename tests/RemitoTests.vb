@@ -91,6 +91,9 @@ Public Class RemitoTests
         frm.cboSres.Text = "Acme"
         frm.txtReferencia.Text = "R-9"
         Dim pdf As String = Path.GetDirectoryName(GetType(frmRemito).Assembly.Location) & "\Remitos\remito1.pdf"
+        Using visor As New FileStream(pdf, FileMode.OpenOrCreate, FileAccess.Read, FileShare.None)
+            Assert.StartsWith("ERROR!", Mensajes(Sub() frm.CmdPDFClick(Nothing, EventArgs.Empty)).Single())
+        End Using
         frm.dgvCostos.Rows(0).Cells("MONTO").Value = ""
         Assert.StartsWith("ERROR!", Mensajes(Sub() frm.CmdPDFClick(Nothing, EventArgs.Empty)).Single())
         frm.dgvCostos.Rows(0).Cells("MONTO").Value = "20"

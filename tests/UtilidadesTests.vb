@@ -3,7 +3,7 @@ Public Class UtilidadesTests
     <Fact>
     Sub LaPlanillaDeFletesCortaTextosLargosYPasaDePagina()
         Dim fletes As New List(Of PresupuestoFlete)
-        For i = 1 To 60
+        For i = 1 To 110
             fletes.Add(New PresupuestoFlete With {.propId = "P" & i, .propFechaPlanificado = "15/12", .propCliente = "Cliente con nombre largo " & i, .propEstado = "S",
                        .propTipoCamion = "Semi", .propKilos = "1200", .propCantBultos = "4", .propClienteOrigen = "Origen", .propClienteDestino = "Destino",
                        .propFolio = "F" & i, .propDescripcion = "Descripcion", .propChofer = "Chofer", .propMatricula = "ABC" & i})
@@ -13,8 +13,8 @@ Public Class UtilidadesTests
         Assert.Contains("SEMANA DEL 14-12-2026 AL 20-12-2026", paginas(0))
         Assert.Contains("Cliente con nom...", paginas(0))
         Assert.Contains("ABC1" & vbLf, paginas(0).Replace(" ", ""))
-        Assert.Contains("ABC60", paginas(1))
-        Assert.Equal(60, String.Join("", paginas).Split({"Semi"}, StringSplitOptions.None).Length - 1)
+        Assert.Contains("ABC110", paginas(1))
+        Assert.Equal(110, String.Join("", paginas).Split({"Semi"}, StringSplitOptions.None).Length - 1)
     End Sub
 
     <Fact>
