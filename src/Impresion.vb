@@ -148,12 +148,13 @@ Public Class Impresion
                     e.Graphics.DrawString(listaCostos(i).Costo, fuenteChica, System.Drawing.Brushes.Black, IArea_Left + 80, IArea_Height)
 
                     e.Graphics.DrawString(listaCostos(i).MontoReal, fuenteChica, System.Drawing.Brushes.Black, IArea_Left + 500, IArea_Height)
-                    ' The empty amount has already been drawn blank. Only the sum takes it as 0,
-                    ' and the change is written back into the caller's list item.
-                    If listaCostos(i).MontoReal = "" Then
-                        listaCostos(i).MontoReal = 0
+                    ' The empty amount has already been drawn blank. Only the sum takes it as 0;
+                    ' the caller's list item keeps its blank amount.
+                    Dim monto As String = listaCostos(i).MontoReal
+                    If monto = "" Then
+                        monto = 0
                     End If
-                    totalCostosAdicionales = totalCostosAdicionales + listaCostos(i).MontoReal
+                    totalCostosAdicionales = totalCostosAdicionales + monto
 
                     e.Graphics.DrawString("__________________________________________________________________________________________", fuente, System.Drawing.Brushes.Black, IArea_Left, IArea_Height + 3)
 
@@ -169,6 +170,9 @@ Public Class Impresion
             e.Graphics.DrawString("N° FACTURA: " + r.Factura, fuenteGrande, System.Drawing.Brushes.Black, IArea_Left, 1100)
 
         End If
+        fuente.Dispose()
+        fuenteChica.Dispose()
+        fuenteGrande.Dispose()
 
 
     End Sub
@@ -219,6 +223,10 @@ Public Class Impresion
 
         e.Graphics.DrawImage(recuadroIzquierdo, recuadroIzquierdoPuntos)
         e.Graphics.DrawImage(recuadroDerecho, recuadroDerechoPuntos)
+        recuadroIzquierdo.Dispose()
+        recuadroDerecho.Dispose()
+        recuadroCentral.Dispose()
+        recuadroInferior.Dispose()
 
     End Sub
 
