@@ -3,30 +3,27 @@ Public Class frmIngresoMasivoAlmacenaje
     Dim p As New pCliente
     Dim pr As New pRemito
 
-    Private Sub frmIngresoMasivoRemitos_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub frmIngresoMasivoAlmacenaje_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         cargarClientes()
     End Sub
 
     Sub cargarClientes()
         Dim clientes As New List(Of Cliente)
-        Dim IDR As Integer
-        IDR = pr.obtenerUltimoNumeo("ALMACENAJE")
+        Dim numero As Integer
+        numero = pr.obtenerUltimoNumero("ALMACENAJE")
 
-        Dim co As Integer
-        co = IDR
         clientes = p.obtenerClientePorTipoRemito("ALMACENAJE")
         For i = 0 To clientes.Count - 1
             ' Numbers continue from the last stored ALMACENAJE number; with 250 stored, clients
             ' get 251, 252 and so on in list order.
-            co = co + 1
-            lstLista.Rows.Add(clientes(i).propNombre, "", clientes(i).CodigoAlma, clientes(i).AlmaCotizado, clientes(i).SeguroCotizado, "", "", "", "", "", Date.Today, co)
+            numero = numero + 1
+            lstLista.Rows.Add(clientes(i).propNombre, "", clientes(i).CodigoAlma, clientes(i).AlmaCotizado, clientes(i).SeguroCotizado, "", "", "", "", "", Date.Today, numero)
         Next
 
     End Sub
     Private Sub cmdGenerar_Click(sender As Object, e As EventArgs) Handles cmdGenerar.Click
         ' controlar que los campos estan completos, los obligatorios
-        Dim pr As New pRemito
-        If ckeckCampos() Then
+        If checkCampos() Then
             For i = 0 To lstLista.Rows.Count - 1
                 Dim r As New Remito
                 Dim row As DataGridViewRow = lstLista.Rows(i)
@@ -72,7 +69,7 @@ Public Class frmIngresoMasivoAlmacenaje
         End If
     End Sub
 
-    Private Function ckeckCampos()
+    Private Function checkCampos()
         For i = 0 To lstLista.Rows.Count - 1
             Dim row As DataGridViewRow = lstLista.Rows(i)
             Try

@@ -11,23 +11,16 @@ Public Class frmIngresoMasivoCanon
 
     Sub cargarClientes()
 
-        Dim ultNumero As Integer
-        Dim dataReturn2 As Object
-        dataReturn2 = pr.obtenerUltimoNumeo("CANON")
+        Dim numero As Integer = pr.obtenerUltimoNumero("CANON")
 
-        ultNumero = dataReturn2
+        Dim clientes As List(Of Cliente) = p.obtenerClientePorTipoRemito("CANON")
 
-        Dim numero As Integer = ultNumero
-
-        Dim datareturn As List(Of Cliente) = New List(Of Cliente)
-        datareturn = p.obtenerClientePorTipoRemito("CANON")
-
-        For c As Integer = 0 To datareturn.Count - 1
+        For c As Integer = 0 To clientes.Count - 1
 
             ' Numbers continue from the last CANON number. If that is 40, three clients get 41, 42
             ' and 43.
             numero = numero + 1
-            lstLista.Rows.Add(datareturn(c).propNombre, "", datareturn(c).ImporteCanon, "", numero, Date.Today)
+            lstLista.Rows.Add(clientes(c).propNombre, "", clientes(c).ImporteCanon, "", numero, Date.Today)
 
         Next
 
@@ -36,9 +29,7 @@ Public Class frmIngresoMasivoCanon
 
     Private Sub cmdGenerar_Click(sender As Object, e As EventArgs) Handles cmdGenerar.Click
 
-        Dim pr As New pRemito
-
-        If ckeckCampos() = True Then
+        If checkCampos() = True Then
 
             For i As Integer = 0 To lstLista.Rows.Count - 1
 
@@ -55,31 +46,31 @@ Public Class frmIngresoMasivoCanon
                 r.Fecha = row.Cells(5).Value.ToString
 
 
-                Dim datareturn As Integer
+                Dim numeroRemito As Integer
                 ' The returned value is the document key used for its cost line, so the document
                 ' is saved first.
-                datareturn = pr.ingresarRemito(r)
+                numeroRemito = pr.ingresarRemito(r)
 
                 Dim pCostoRem As New pCostoRemito
 
-                Dim ecr As New CostoRemito
-                Dim i2 As New pCosto
+                Dim costoRemito As New CostoRemito
+                Dim pC As New pCosto
                 Dim costo As New Costo
 
-                Dim listaEcr As New List(Of CostoRemito)
+                Dim listaCostoRemito As New List(Of CostoRemito)
 
                 ' Every document gets one cost line for code 625, with the row's amount.
-                costo = i2.obtenerCostosPorCodigo(625)
+                costo = pC.obtenerCostosPorCodigo(625)
 
-                ecr.CodigoCosto = costo.Codigo
-                ecr.Remito = datareturn
-                ecr.IdCosto = costo.Id
-                ecr.MontoReal = row.Cells(2).Value.ToString
+                costoRemito.CodigoCosto = costo.Codigo
+                costoRemito.Remito = numeroRemito
+                costoRemito.IdCosto = costo.Id
+                costoRemito.MontoReal = row.Cells(2).Value.ToString
 
-                listaEcr.Add(ecr)
+                listaCostoRemito.Add(costoRemito)
 
 
-                pCostoRem.ingresarCostoRemito(datareturn, listaEcr)
+                pCostoRem.ingresarCostoRemito(numeroRemito, listaCostoRemito)
 
 
             Next
@@ -98,7 +89,7 @@ Public Class frmIngresoMasivoCanon
     ''' <summary>
     ''' With no rows this returns True.
     ''' </summary>
-    Private Function ckeckCampos()
+    Private Function checkCampos()
 
         For i As Integer = 0 To lstLista.Rows.Count - 1
 

@@ -99,7 +99,7 @@ Public Class pRemito
         ' to read this relaxed year-month-day text as a date.
         Dim fechaFormateada As String = remito.Fecha.Year & "-" & remito.Fecha.Month & "-" & remito.Fecha.Day
 
-        ' obtenerUltimoNumeo reads Rows(0) of the "remito" table without resetting it. This reset
+        ' obtenerUltimoNumero reads Rows(0) of the "remito" table without resetting it. This reset
         ' must come first, or an older row would be read as the maximum.
         dataset.Reset()
 
@@ -116,7 +116,7 @@ Public Class pRemito
         Else
             ' Numbering is per tipo. If the highest number for the tipo is 41, the new note gets
             ' 42. If no note of that tipo exists, the maximum reads as 0, so the first one gets 1.
-            numero = obtenerUltimoNumeo(remito.Tipo) + 1
+            numero = obtenerUltimoNumero(remito.Tipo) + 1
         End If
 
         ' Drops the table left by the maximum query before the insert runs through the same
@@ -157,7 +157,7 @@ Public Class pRemito
     ''' Returns the highest numero stored for the given tipo, or 0 if there is none. Callers must
     ''' reset the DataSet before calling, because the result is read from Rows(0) of "remito".
     ''' </summary>
-    Public Function obtenerUltimoNumeo(tipo As String)
+    Public Function obtenerUltimoNumero(tipo As String)
 
         command.Connection = connGlobal
 
@@ -708,23 +708,23 @@ Public Class pRemito
     End Function
 
     ''' <summary>
-    ''' Despite its name, tipo here is a column name, not a note type. It is quoted through
-    ''' nombreColumna, and the search is limited to notes not marked 'FACTURADO'.
+    ''' Searches the column named by columna, quoted through nombreColumna. The search is limited
+    ''' to notes not marked 'FACTURADO'.
     ''' </summary>
-    Public Function obtenerRemitosPorValor(tipo As String, valor As String)
+    Public Function obtenerRemitosPorValor(columna As String, valor As String)
 
 
         dataset.Reset()
         Dim listado As New List(Of Remito)
-        Dim identificador As String = ""
+        Dim operador As String = ""
 
         ' Only the sres column is searched as a prefix, so "Ana" becomes "Ana%". Every other
         ' column must match the value exactly.
-        If tipo = "sres" Then
-            identificador = "like"
+        If columna = "sres" Then
+            operador = "like"
             valor = valor & "%"
         Else
-            identificador = "="
+            operador = "="
         End If
 
         command.Connection = connGlobal
@@ -736,7 +736,7 @@ Public Class pRemito
 				r.personal, r.tareas_realizadas, r.materiales, r.detalle, r.transporte, r.matricula, r.remolque, r.nombre, r.habilitacion, r.hora_habilitacion,
 				r.factura, r.empresa, r.fecha, r.estado, r.estado_facturacion, r.sector, r.pap_ing, r.pap_frac_ing, r.pap_x_erro, r.proveedor, r.stock, r.cbm, r.tonelada,
 				r.tipo, sum(cr.monto_personalizado) as total_costos
-				From remito r LEFT JOIN costo_remito cr on r.numero = cr.id_remito where " + nombreColumna(tipo) + " " + identificador + " @valor 
+				From remito r LEFT JOIN costo_remito cr on r.numero = cr.id_remito where " + nombreColumna(columna) + " " + operador + " @valor 
 				and estado_facturacion <> 'FACTURADO' group by r.numero, r.tipo ORDER BY r.numero DESC"
 
         command.Parameters.Clear()
