@@ -33,8 +33,8 @@ Partial Class frmPendienteFacturacion
         Me.lblInfo = New System.Windows.Forms.Label
         Me.cmdExportar = New System.Windows.Forms.Button
         Me.cmdPDF = New System.Windows.Forms.Button
-        Me.button2 = New System.Windows.Forms.Button
-        Me.button1 = New System.Windows.Forms.Button
+        Me.cmdActualizar = New System.Windows.Forms.Button
+        Me.cmdSeleccionarTodos = New System.Windows.Forms.Button
         Me.lstLista = New System.Windows.Forms.DataGridView
         Me.cboTipo = New System.Windows.Forms.ComboBox
         Me.Label1 = New System.Windows.Forms.Label
@@ -138,24 +138,24 @@ Partial Class frmPendienteFacturacion
         Me.cmdPDF.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         Me.cmdPDF.UseVisualStyleBackColor = True
         '
-        'button2
+        'cmdActualizar
         '
-        Me.button2.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.button2.Location = New System.Drawing.Point(129, 397)
-        Me.button2.Name = "button2"
-        Me.button2.Size = New System.Drawing.Size(96, 37)
-        Me.button2.TabIndex = 95
-        Me.button2.Text = "ACTUALIZAR"
-        Me.button2.UseVisualStyleBackColor = True
+        Me.cmdActualizar.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.cmdActualizar.Location = New System.Drawing.Point(129, 397)
+        Me.cmdActualizar.Name = "cmdActualizar"
+        Me.cmdActualizar.Size = New System.Drawing.Size(96, 37)
+        Me.cmdActualizar.TabIndex = 95
+        Me.cmdActualizar.Text = "ACTUALIZAR"
+        Me.cmdActualizar.UseVisualStyleBackColor = True
         '
-        'button1
+        'cmdSeleccionarTodos
         '
-        Me.button1.Location = New System.Drawing.Point(12, 397)
-        Me.button1.Name = "button1"
-        Me.button1.Size = New System.Drawing.Size(96, 37)
-        Me.button1.TabIndex = 94
-        Me.button1.Text = "SELECCIONAR TODOS"
-        Me.button1.UseVisualStyleBackColor = True
+        Me.cmdSeleccionarTodos.Location = New System.Drawing.Point(12, 397)
+        Me.cmdSeleccionarTodos.Name = "cmdSeleccionarTodos"
+        Me.cmdSeleccionarTodos.Size = New System.Drawing.Size(96, 37)
+        Me.cmdSeleccionarTodos.TabIndex = 94
+        Me.cmdSeleccionarTodos.Text = "SELECCIONAR TODOS"
+        Me.cmdSeleccionarTodos.UseVisualStyleBackColor = True
         '
         'lstLista
         '
@@ -315,8 +315,8 @@ Partial Class frmPendienteFacturacion
         Me.Controls.Add(Me.lblInfo)
         Me.Controls.Add(Me.cmdExportar)
         Me.Controls.Add(Me.cmdPDF)
-        Me.Controls.Add(Me.button2)
-        Me.Controls.Add(Me.button1)
+        Me.Controls.Add(Me.cmdActualizar)
+        Me.Controls.Add(Me.cmdSeleccionarTodos)
         Me.Controls.Add(Me.lstLista)
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
         Me.Name = "frmPendienteFacturacion"
@@ -328,8 +328,8 @@ Partial Class frmPendienteFacturacion
 
     End Sub
     Private WithEvents lstLista As System.Windows.Forms.DataGridView
-    Private WithEvents button1 As System.Windows.Forms.Button
-    Private WithEvents button2 As System.Windows.Forms.Button
+    Private WithEvents cmdSeleccionarTodos As System.Windows.Forms.Button
+    Private WithEvents cmdActualizar As System.Windows.Forms.Button
     Public WithEvents cmdPDF As System.Windows.Forms.Button
     Public WithEvents cmdExportar As System.Windows.Forms.Button
     Private lblInfo As System.Windows.Forms.Label

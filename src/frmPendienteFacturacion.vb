@@ -29,7 +29,6 @@ Public Class frmPendienteFacturacion
         Me.lstLista.Rows.Clear()
 
         Dim p As New pRemito
-        Dim pCliente As New pCliente
 
         listaRemitos = p.obtenerRemitosFacturacion
 
@@ -42,7 +41,7 @@ Public Class frmPendienteFacturacion
 
     End Sub
 
-    Sub Button1Click(sender As Object, e As EventArgs) Handles button1.Click
+    Sub CmdSeleccionarTodosClick(sender As Object, e As EventArgs) Handles cmdSeleccionarTodos.Click
 
         For Each Row As DataGridViewRow In lstLista.Rows
             ' Cells(1) is the FACTURADO check column; this flips each row's own state rather than
@@ -55,7 +54,7 @@ Public Class frmPendienteFacturacion
         Next
     End Sub
 
-    Sub Button2Click(sender As Object, e As EventArgs) Handles button2.Click
+    Sub CmdActualizarClick(sender As Object, e As EventArgs) Handles cmdActualizar.Click
 
         Cursor.Current = Cursors.WaitCursor
 
@@ -137,8 +136,8 @@ Public Class frmPendienteFacturacion
         Me.lstLista.Width = Me.Width - 50
         Me.lstLista.Height = Me.Height - 220
         Me.cmdPDF.Top = (Me.Height - 150)
-        Me.button2.Top = (Me.Height - 150)
-        Me.button1.Top = (Me.Height - 150)
+        Me.cmdActualizar.Top = (Me.Height - 150)
+        Me.cmdSeleccionarTodos.Top = (Me.Height - 150)
         Me.cmdExportar.Top = (Me.Height - 150)
         Me.lblInfo.Top = (Me.Height - 100)
         Me.lstLista.Columns("BULTOS").Width = 70
@@ -227,7 +226,6 @@ Public Class frmPendienteFacturacion
 
         Cursor.Current = Cursors.WaitCursor
         Dim p As New pRemito
-        Dim pCliente As New pCliente
 
 
         Dim valor, campo As String
@@ -292,13 +290,11 @@ Public Class frmPendienteFacturacion
 
     Public Sub cargarDatosLista(r As Remito)
 
-        Dim pCosto = New pCostoRemito
-
         ' The icon file is read from the application folder once per row; if it is missing, this
         ' throws. The row keeps only its 35 x 35 copy, so the file is let go at once.
-        Dim img2 As Image = Image.FromFile(IO.Path.Combine(My.Application.Info.DirectoryPath, "adjuntarCosto2.ico"))
-        Dim bm As New Bitmap(img2, New Size(35, 35))
-        img2.Dispose()
+        Dim icono As Image = Image.FromFile(IO.Path.Combine(My.Application.Info.DirectoryPath, "adjuntarCosto2.ico"))
+        Dim bm As New Bitmap(icono, New Size(35, 35))
+        icono.Dispose()
 
 
         ' Values must follow the designer's column order: COSTOS, check, NUMERO and so on.
@@ -311,7 +307,7 @@ Public Class frmPendienteFacturacion
         cargarLista()
     End Sub
 
-    Private Sub ComboBox1_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cboTipo.SelectedIndexChanged
+    Private Sub cboTipo_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cboTipo.SelectedIndexChanged
 
         Me.lstLista.Rows.Clear()
 
@@ -348,10 +344,6 @@ Public Class frmPendienteFacturacion
             For index = 0 To (listaRemitos.Count - 1)
 
                 If listaRemitos.Item(index).Id = item Then
-                    Dim r As New Remito
-
-                    r = listaRemitos.Item(index)
-
                     ' Uses the form's default instance and sets the remito number after showing
                     ' it.
                     frmAdjuntarCosto.Show()

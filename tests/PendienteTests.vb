@@ -37,7 +37,7 @@ Public Class PendienteTests
 
         Fila(frm, 2).Cells("check").Value = True
         Fila(frm, 1).Cells("FACTURA").Value = "F-9"
-        Assert.Equal({"Se actualizaron los datos"}, Mensajes(Sub() frm.Button2Click(Nothing, EventArgs.Empty)))
+        Assert.Equal({"Se actualizaron los datos"}, Mensajes(Sub() frm.CmdActualizarClick(Nothing, EventArgs.Empty)))
         frm.Button3Click(Nothing, EventArgs.Empty)
         Assert.Equal({"4", "3", "1"}, Columna(frm, "NUMERO"))
         Assert.Equal("F-9", New pRemito().obtenerRemitoPorId("1", False).Factura)
@@ -71,11 +71,11 @@ Public Class PendienteTests
         Assert.Equal({"4"}, Columna(frm, "NUMERO"))
         Ctl(Of Control)(frm, "txtBuscar").Text = "NADA"
         Assert.Equal({"No hay remitos sin facturar para esa búsqueda"}, Mensajes(Sub() frm.CmdBuscarClick(Nothing, EventArgs.Empty)))
-        Assert.Equal({"No hay items para actualizar"}, Mensajes(Sub() frm.Button2Click(Nothing, EventArgs.Empty)))
+        Assert.Equal({"No hay items para actualizar"}, Mensajes(Sub() frm.CmdActualizarClick(Nothing, EventArgs.Empty)))
 
         frm.Button3Click(Nothing, EventArgs.Empty)
         Lista(frm).Rows(0).Cells("check").Value = True
-        frm.Button1Click(Nothing, EventArgs.Empty)
+        frm.CmdSeleccionarTodosClick(Nothing, EventArgs.Empty)
         Assert.Equal({"False", "True", "True", "True"}, Columna(frm, "check"))
         frm.Close()
     End Sub
@@ -92,7 +92,7 @@ Public Class PendienteTests
         Dim ingreso As DataGridViewRow = Lista(frm).Rows(Array.IndexOf(Columna(frm, "TIPO"), "INGRESO"))
         ingreso.Cells("check").Value = True
         ingreso.Cells("FACTURA").Value = "F-1"
-        Mensajes(Sub() frm.Button2Click(Nothing, EventArgs.Empty))
+        Mensajes(Sub() frm.CmdActualizarClick(Nothing, EventArgs.Empty))
         frm.Button3Click(Nothing, EventArgs.Empty)
         Assert.Equal({"EGRESO"}, Columna(frm, "TIPO"))
         Assert.Equal({""}, Columna(frm, "FACTURA"))
@@ -128,7 +128,7 @@ Public Class PendienteTests
         ' The grid no longer holds the listed notes.
         Ctl(Of Control)(frm, "cboTipo").Text = "EGRESO"
         Assert.Contains(";30;REF-Acme;", exportar()(3))
-        Mensajes(Sub() frm.Button2Click(Nothing, EventArgs.Empty))
+        Mensajes(Sub() frm.CmdActualizarClick(Nothing, EventArgs.Empty))
         Assert.Contains(";30;REF-Acme;", exportar()(3))
         frm.Close()
     End Sub
