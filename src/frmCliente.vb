@@ -26,12 +26,11 @@ Public Class frmCliente
         Else
             If txtNombre.Text <> "" Then
                 Dim c2 As New Cliente
-                Dim pcl As New pCliente
                 ' Duplicate check is by name and only for new clients; a modify can rename onto an
                 ' existing name.
-                c2 = pcl.obtenerCliente(txtNombre.Text)
+                c2 = p.obtenerCliente(txtNombre.Text)
                 If c2 Is Nothing Then
-                    pcl.ingresarCliente(c)
+                    p.ingresarCliente(c)
                     listarClientes("")
                     vaciarCampos()
 
@@ -115,7 +114,6 @@ Public Class frmCliente
     End Sub
 
     Public Sub FrmClienteLoad(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim u As New Utilidades
         ' Columns are added before listing so the Details view has headers for the subitems.
         diseñoLista()
         listarClientes("")

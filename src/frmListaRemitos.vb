@@ -348,7 +348,7 @@ Public Class frmListaRemitos
         frmRemito.txtNombre.Text = lstLista.Items(lstLista.SelectedIndices(0)).SubItems(18).Text
         frmRemito.txtPersonal.Text = lstLista.Items(lstLista.SelectedIndices(0)).SubItems(19).Text
         frmRemito.txtPersonalCarga.Text = lstLista.Items(lstLista.SelectedIndices(0)).SubItems(20).Text
-        frmRemito.txtPersolanPiso.Text = lstLista.Items(lstLista.SelectedIndices(0)).SubItems(21).Text
+        frmRemito.txtPersonalPiso.Text = lstLista.Items(lstLista.SelectedIndices(0)).SubItems(21).Text
         frmRemito.txtPsto.Text = lstLista.Items(lstLista.SelectedIndices(0)).SubItems(22).Text
         frmRemito.txtRemolque.Text = lstLista.Items(lstLista.SelectedIndices(0)).SubItems(23).Text
         frmRemito.txtDetalle.Text = lstLista.Items(lstLista.SelectedIndices(0)).SubItems(24).Text
@@ -403,18 +403,18 @@ Public Class frmListaRemitos
             ' own file name, which keeps one export from writing over another.
             Dim rnd As New Random
             Dim NumRandom As String = rnd.Next
-            Dim sDirectorio As String
+            Dim rutaArchivo As String
 
             'Creamos un directorio en la carpeta de la aplicacion si no existe
             Directory.CreateDirectory(Application.StartupPath & "/PlanillasExcelExport")
 
             'Creamos el archivo Excel donde escribiremos las lineas
-            sDirectorio = Application.StartupPath & "/PlanillasExcelExport/" & NumRandom & "Remitos-" & fechaD & "-" & fechaH & ".xls"
+            rutaArchivo = Application.StartupPath & "/PlanillasExcelExport/" & NumRandom & "Remitos-" & fechaD & "-" & fechaH & ".xls"
 
             ' The file is tab-separated text with an .xls extension, opened by whatever program
             ' Windows associates with it. False means any existing file with this name is
             ' overwritten.
-            Using sw As New StreamWriter(sDirectorio, False)
+            Using sw As New StreamWriter(rutaArchivo, False)
                 Dim filaEncabezados As String = ""
                 For i As Integer = 0 To lstLista.Columns.Count - 1
                     filaEncabezados &= lstLista.Columns(i).Text & vbTab
@@ -423,19 +423,14 @@ Public Class frmListaRemitos
                 sw.WriteLine("DESDE " & fechaD & " HASTA " & fechaH)
                 sw.WriteLine(filaEncabezados)
                 filaEncabezados = ""
-                Dim columnas As Integer = 0
 
                 For Each item As ListViewItem In lstLista.Items
                     For Each subItem As ListViewItem.ListViewSubItem In item.SubItems
                         ' Line breaks inside a cell are replaced with spaces so each ListView row
                         ' stays on a single line of the file.
                         filaEncabezados &= quitarSaltosLinea(subItem.Text, " ") & vbTab
-                        If columnas < lstLista.Columns.Count - 1 Then
-                            columnas += 1
-                        End If
                     Next
 
-                    columnas = 0
                     ' GRABAMOS LA LINEA
                     sw.WriteLine(filaEncabezados)
                     filaEncabezados = ""
@@ -446,7 +441,7 @@ Public Class frmListaRemitos
 
             ' This opens the file with the associated application. If that fails, the catch below
             ' shows the error.
-            Call New Utilidades().abrirArchivo(New ProcessStartInfo(sDirectorio))
+            Call New Utilidades().abrirArchivo(New ProcessStartInfo(rutaArchivo))
             ''Finalizamos exportacion
         Catch ex As Exception
             ' The open-file case is recognised only by the word "access" in the exception message,

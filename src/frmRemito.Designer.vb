@@ -77,8 +77,8 @@ Partial Class frmRemito
         Me.txtNombre = New System.Windows.Forms.TextBox()
         Me.lblPersonalCarga = New System.Windows.Forms.Label()
         Me.txtPersonalCarga = New System.Windows.Forms.TextBox()
-        Me.lblPersolanPiso = New System.Windows.Forms.Label()
-        Me.txtPersolanPiso = New System.Windows.Forms.TextBox()
+        Me.lblPersonalPiso = New System.Windows.Forms.Label()
+        Me.txtPersonalPiso = New System.Windows.Forms.TextBox()
         Me.lblTrasbordo = New System.Windows.Forms.Label()
         Me.txtTrasbordo = New System.Windows.Forms.TextBox()
         Me.lblElevador = New System.Windows.Forms.Label()
@@ -549,20 +549,20 @@ Partial Class frmRemito
         Me.txtPersonalCarga.TabIndex = 27
         Me.txtPersonalCarga.Name = "txtPersonalCarga"
         '
-        'lblPersolanPiso
+        'lblPersonalPiso
         '
-        Me.lblPersolanPiso.Location = New System.Drawing.Point(512, 205)
-        Me.lblPersolanPiso.Size = New System.Drawing.Size(105, 13)
-        Me.lblPersolanPiso.Text = "PERSONAL PISO:"
-        Me.lblPersolanPiso.Name = "lblPersolanPiso"
+        Me.lblPersonalPiso.Location = New System.Drawing.Point(512, 205)
+        Me.lblPersonalPiso.Size = New System.Drawing.Size(105, 13)
+        Me.lblPersonalPiso.Text = "PERSONAL PISO:"
+        Me.lblPersonalPiso.Name = "lblPersonalPiso"
         '
-        'txtPersolanPiso
+        'txtPersonalPiso
         '
-        Me.txtPersolanPiso.BackColor = System.Drawing.SystemColors.Info
-        Me.txtPersolanPiso.Location = New System.Drawing.Point(622, 202)
-        Me.txtPersolanPiso.Size = New System.Drawing.Size(130, 20)
-        Me.txtPersolanPiso.TabIndex = 28
-        Me.txtPersolanPiso.Name = "txtPersolanPiso"
+        Me.txtPersonalPiso.BackColor = System.Drawing.SystemColors.Info
+        Me.txtPersonalPiso.Location = New System.Drawing.Point(622, 202)
+        Me.txtPersonalPiso.Size = New System.Drawing.Size(130, 20)
+        Me.txtPersonalPiso.TabIndex = 28
+        Me.txtPersonalPiso.Name = "txtPersonalPiso"
         '
         'lblTrasbordo
         '
@@ -955,8 +955,8 @@ Partial Class frmRemito
         Me.Controls.Add(Me.lblElevador)
         Me.Controls.Add(Me.txtTrasbordo)
         Me.Controls.Add(Me.lblTrasbordo)
-        Me.Controls.Add(Me.txtPersolanPiso)
-        Me.Controls.Add(Me.lblPersolanPiso)
+        Me.Controls.Add(Me.txtPersonalPiso)
+        Me.Controls.Add(Me.lblPersonalPiso)
         Me.Controls.Add(Me.txtPersonalCarga)
         Me.Controls.Add(Me.lblPersonalCarga)
         Me.Controls.Add(Me.txtNombre)
@@ -1077,8 +1077,8 @@ Partial Class frmRemito
     Friend WithEvents txtNombre As System.Windows.Forms.TextBox
     Friend WithEvents lblPersonalCarga As System.Windows.Forms.Label
     Friend WithEvents txtPersonalCarga As System.Windows.Forms.TextBox
-    Friend WithEvents lblPersolanPiso As System.Windows.Forms.Label
-    Friend WithEvents txtPersolanPiso As System.Windows.Forms.TextBox
+    Friend WithEvents lblPersonalPiso As System.Windows.Forms.Label
+    Friend WithEvents txtPersonalPiso As System.Windows.Forms.TextBox
     Friend WithEvents lblTrasbordo As System.Windows.Forms.Label
     Friend WithEvents txtTrasbordo As System.Windows.Forms.TextBox
     Friend WithEvents lblElevador As System.Windows.Forms.Label

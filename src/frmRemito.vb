@@ -102,7 +102,7 @@ Public Class frmRemito
         r.Remolque = txtRemolque.Text
         r.Nombre = txtNombre.Text
         r.PersonalCarga = txtPersonalCarga.Text
-        r.PersonalPiso = txtPersolanPiso.Text
+        r.PersonalPiso = txtPersonalPiso.Text
         r.Trasbordo = txtTrasbordo.Text
         r.UsoElevador = txtElevador.Text
         r.TiempoCarga = txtTiempoCarga.Text
