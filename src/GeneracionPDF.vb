@@ -15,7 +15,6 @@ Public Class GeneracionPDF
         Dim document As New Document(PageSize.A4, 0.0F, 0.0F, 0.0F, 0.0F)
         Dim fontBlanca As BaseFont = FontFactory.GetFont("Helvetica", 12, Font.NORMAL).BaseFont
         Dim fontBold As BaseFont = FontFactory.GetFont("Helvetica", 12, Font.BOLD).BaseFont
-        Dim fontBoldMedium As BaseFont
         Dim writer As PdfWriter
         Dim cb As PdfContentByte
         ' The frame images load before the Try, so a missing image file throws to the caller

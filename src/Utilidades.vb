@@ -81,13 +81,13 @@ Public Class Utilidades
         Dim cb As PdfContentByte
 
         'AGREGAMOS UNA IMAGEN DE OTROS ORIGENES
-        Dim trace As Image = Image.GetInstance(IO.Path.Combine(My.Application.Info.DirectoryPath, "grafico.jpg"))
+        Dim grafico As Image = Image.GetInstance(IO.Path.Combine(My.Application.Info.DirectoryPath, "grafico.jpg"))
 
         'reducimos el tamaño de la imagen
-        trace.ScalePercent(60)
+        grafico.ScalePercent(60)
         ' An absolute position places the image at these page coordinates whatever the document
         ' margins are. 0,0 is the bottom-left corner.
-        trace.SetAbsolutePosition(18, 400)
+        grafico.SetAbsolutePosition(18, 400)
 
         Try
             'CREAMOS EL LUGAR DE ORIGEN Y EL NOMBRE QUE TENDRA NUESTRO DOCUMENTO PDF
@@ -102,7 +102,7 @@ Public Class Utilidades
             cb.BeginText()
 
             'AGREGAMOS LA IMAGEN AL DOCUMENTO
-            document.Add(trace)
+            document.Add(grafico)
             cb.EndText()
             writer.Flush()
             document.Close()
@@ -149,9 +149,6 @@ Public Class Utilidades
         Dim bf As BaseFont
         Dim bfbold As BaseFont
 
-        Dim bfitalic As BaseFont
-        Dim bfbolditalic As BaseFont
-
         Dim r As New Random
         ' A random non-negative number prefixes the file name, so several sheets for the same week
         ' get separate files. If the same number comes up again, FileMode.Create overwrites the
@@ -164,11 +161,11 @@ Public Class Utilidades
 
         ' All three images are loaded before the Try. A missing file throws out of this method
         ' without opening anything.
-        Dim trace As Image = Image.GetInstance(IO.Path.Combine(My.Application.Info.DirectoryPath, "selmevia.png"))
-        trace.ScalePercent(50)
+        Dim logo As Image = Image.GetInstance(IO.Path.Combine(My.Application.Info.DirectoryPath, "selmevia.png"))
+        logo.ScalePercent(50)
         ' Positions are measured from the top of an A2 page. The logo sits 40 points below the top
         ' edge, and the two background strips sit 100 and 118 points below it.
-        trace.SetAbsolutePosition(20, iTextSharp.text.PageSize.A2.Height - 40)
+        logo.SetAbsolutePosition(20, iTextSharp.text.PageSize.A2.Height - 40)
 
         Dim fondo As Image = Image.GetInstance(IO.Path.Combine(My.Application.Info.DirectoryPath, "fondo_fecha.png"))
         fondo.ScalePercent(50)
@@ -189,15 +186,12 @@ Public Class Utilidades
             cb.BeginText()
             bf = FontFactory.GetFont(FontFactory.HELVETICA, 12, Font.NORMAL).BaseFont
             bfbold = FontFactory.GetFont(FontFactory.HELVETICA, 12, Font.BOLD).BaseFont
-            bfbolditalic = FontFactory.GetFont(FontFactory.HELVETICA, 12, Font.UNDERLINE).BaseFont
-            bfitalic = FontFactory.GetFont(FontFactory.HELVETICA, 12, Font.ITALIC).BaseFont
             'AGREGAMOS LA IMAGEN AL DOCUMENTO
-            documento.Add(trace)
+            documento.Add(logo)
             documento.Add(fondo)
             documento.Add(fondoCabeceras)
 
             Dim posicionFila = 100
-            Dim desplazamiento = 20
 
             'ESCRIBIMOS NUESTRA COLUMNA EN NEGRITA
             cb.SetFontAndSize(bfbold, 12)
@@ -302,7 +296,7 @@ Public Class Utilidades
                 cb.ShowTextAligned(0, listaPresupuestoFlete.Item(i).propId.ToString, 20, iTextSharp.text.PageSize.A2.Height - posicionFila, 0)
                 cb.ShowTextAligned(0, listaPresupuestoFlete.Item(i).propFechaPlanificado.ToString, 70, iTextSharp.text.PageSize.A2.Height - posicionFila, 0)
                 cb.ShowTextAligned(0, listaPresupuestoFlete.Item(i).propCliente.ToString, 140, iTextSharp.text.PageSize.A2.Height - posicionFila, 0)
-                cb.ShowTextAligned(0, listaPresupuestoFlete.Item(i).PropEstado.ToString, 240, iTextSharp.text.PageSize.A2.Height - posicionFila, 0)
+                cb.ShowTextAligned(0, listaPresupuestoFlete.Item(i).propEstado.ToString, 240, iTextSharp.text.PageSize.A2.Height - posicionFila, 0)
                 cb.ShowTextAligned(0, listaPresupuestoFlete.Item(i).propTipoCamion.ToString, 270, iTextSharp.text.PageSize.A2.Height - posicionFila, 0)
                 cb.ShowTextAligned(0, listaPresupuestoFlete.Item(i).propKilos.ToString, 410, iTextSharp.text.PageSize.A2.Height - posicionFila, 0)
                 cb.ShowTextAligned(0, listaPresupuestoFlete.Item(i).propCantBultos.ToString, 440, iTextSharp.text.PageSize.A2.Height - posicionFila, 0)
@@ -365,9 +359,6 @@ Public Class Utilidades
         Dim bf As BaseFont
         Dim bfbold As BaseFont
 
-        Dim bfitalic As BaseFont
-        Dim bfbolditalic As BaseFont
-
         Dim r As New Random
         Dim numeroAleatorio As String = r.Next()
         ' The random prefix keeps repeated billing sheets from landing on the same file name.
@@ -376,9 +367,9 @@ Public Class Utilidades
         Dim ALTO_PDF = 20
 
 
-        Dim trace As Image = Image.GetInstance(IO.Path.Combine(My.Application.Info.DirectoryPath, "selmevia.png"))
-        trace.ScalePercent(50)
-        trace.SetAbsolutePosition(20, iTextSharp.text.PageSize.A2.Height - 40)
+        Dim logo As Image = Image.GetInstance(IO.Path.Combine(My.Application.Info.DirectoryPath, "selmevia.png"))
+        logo.ScalePercent(50)
+        logo.SetAbsolutePosition(20, iTextSharp.text.PageSize.A2.Height - 40)
 
         Dim fondo As Image = Image.GetInstance(IO.Path.Combine(My.Application.Info.DirectoryPath, "fondo_fecha.png"))
         fondo.ScalePercent(50)
@@ -399,17 +390,14 @@ Public Class Utilidades
             cb.BeginText()
             bf = FontFactory.GetFont(FontFactory.HELVETICA, 12, Font.NORMAL).BaseFont
             bfbold = FontFactory.GetFont(FontFactory.HELVETICA, 12, Font.BOLD).BaseFont
-            bfbolditalic = FontFactory.GetFont(FontFactory.HELVETICA, 12, Font.UNDERLINE).BaseFont
-            bfitalic = FontFactory.GetFont(FontFactory.HELVETICA, 12, Font.ITALIC).BaseFont
             'AGREGAMOS LA IMAGEN AL DOCUMENTO
-            documento.Add(trace)
+            documento.Add(logo)
             documento.Add(fondo)
             documento.Add(fondoCabeceras)
 
             ' posicionFila counts points down from the top of the page. The header row starts at
             ' 115.
             Dim posicionFila = 100
-            Dim desplazamiento = 20
 
             'ESCRIBIMOS NUESTRA COLUMNA EN NEGRITA
             cb.SetFontAndSize(bfbold, 14)
@@ -567,25 +555,22 @@ Public Class Utilidades
         Dim writer As PdfWriter
         Dim bf As BaseFont
         Dim bfbold As BaseFont
-
-        Dim bfitalic As BaseFont
-        Dim bfbolditalic As BaseFont
         Dim cb As PdfContentByte
 
 
         ' The three template images are stacked at y 650, 420 and 150 at half size. They make up
         ' the printed form that the fixed text positions below are lined up against.
-        Dim trace As Image = Image.GetInstance(IO.Path.Combine(My.Application.Info.DirectoryPath, "plantillaremito1.jpg"))
-        trace.ScalePercent(50)
-        trace.SetAbsolutePosition(20, 650)
+        Dim plantilla1 As Image = Image.GetInstance(IO.Path.Combine(My.Application.Info.DirectoryPath, "plantillaremito1.jpg"))
+        plantilla1.ScalePercent(50)
+        plantilla1.SetAbsolutePosition(20, 650)
 
-        Dim trace2 As Image = Image.GetInstance(IO.Path.Combine(My.Application.Info.DirectoryPath, "plantillaremito2.jpg"))
-        trace2.ScalePercent(50)
-        trace2.SetAbsolutePosition(20, 420)
+        Dim plantilla2 As Image = Image.GetInstance(IO.Path.Combine(My.Application.Info.DirectoryPath, "plantillaremito2.jpg"))
+        plantilla2.ScalePercent(50)
+        plantilla2.SetAbsolutePosition(20, 420)
 
-        Dim trace3 As Image = Image.GetInstance(IO.Path.Combine(My.Application.Info.DirectoryPath, "plantillaremito3.jpg"))
-        trace3.ScalePercent(50)
-        trace3.SetAbsolutePosition(20, 150)
+        Dim plantilla3 As Image = Image.GetInstance(IO.Path.Combine(My.Application.Info.DirectoryPath, "plantillaremito3.jpg"))
+        plantilla3.ScalePercent(50)
+        plantilla3.SetAbsolutePosition(20, 150)
 
         Dim r As New Random
         Dim numeroAleatorio As String = r.Next()
@@ -603,13 +588,11 @@ Public Class Utilidades
 
             bf = FontFactory.GetFont(FontFactory.HELVETICA, 12, Font.NORMAL).BaseFont
             bfbold = FontFactory.GetFont(FontFactory.HELVETICA, 12, Font.BOLD).BaseFont
-            bfbolditalic = FontFactory.GetFont(FontFactory.HELVETICA, 12, Font.UNDERLINE).BaseFont
-            bfitalic = FontFactory.GetFont(FontFactory.HELVETICA, 12, Font.ITALIC).BaseFont
 
             cb.SetFontAndSize(bfbold, 12)
-            document.Add(trace)
-            document.Add(trace2)
-            document.Add(trace3)
+            document.Add(plantilla1)
+            document.Add(plantilla2)
+            document.Add(plantilla3)
 
 
             cb.SetFontAndSize(bf, 12)
